@@ -1,0 +1,61 @@
+Partial Class frmCL
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents NumericUpDown2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ComboBox_match As System.Windows.Forms.ComboBox
+    Friend WithEvents Label_match As System.Windows.Forms.Label
+    Friend WithEvents Panel_playoff As System.Windows.Forms.Panel
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents NumericUpDown4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents TabPage_matches As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage_team As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage_league As System.Windows.Forms.TabPage
+    Friend WithEvents ListView_playoff As System.Windows.Forms.ListView
+    Friend WithEvents Label_home_group As System.Windows.Forms.Label
+    Friend WithEvents Label_home_playoff As System.Windows.Forms.Label
+    Friend WithEvents Label_away_playoff As System.Windows.Forms.Label
+    Friend WithEvents Label_away_group As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_team As System.Windows.Forms.ComboBox
+    Friend WithEvents Label_team As System.Windows.Forms.Label
+    Friend WithEvents Label_title As System.Windows.Forms.Label
+    Friend WithEvents Label_champ As System.Windows.Forms.Label
+    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents ComboBox_name As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel_user As System.Windows.Forms.Panel
+    Friend WithEvents Label_cup_name As System.Windows.Forms.Label
+    Friend WithEvents TextBox_cup_name As System.Windows.Forms.TextBox
+    Friend WithEvents Label_season As System.Windows.Forms.Label
+    Friend WithEvents TextBox_season As System.Windows.Forms.TextBox
+    Friend WithEvents Button_ok As System.Windows.Forms.Button
+    Friend WithEvents Button_cancel As System.Windows.Forms.Button
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_close As System.Windows.Forms.MenuItem
+    Friend WithEvents ColumnHeader12 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents PictureBox_home_flag_playoff As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox_away_flag_playoff As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox_home_flag_group As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox_away_flag_group As System.Windows.Forms.PictureBox
+    Friend WithEvents MenuItem_details As System.Windows.Forms.MenuItem
+    Friend WithEvents ImageList_flags As System.Windows.Forms.ImageList
+    Friend WithEvents PictureBox_flag As System.Windows.Forms.PictureBox
+End Class
