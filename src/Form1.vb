@@ -46,7 +46,8 @@ Partial Public Class Form1
 
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Ends the message loop started in Main, so closing the main window quits the program.
-        Application.Exit()
+        ' ExitThread, since Application.Exit raises this event again and never returns under Mono.
+        Application.ExitThread()
 
 
     End Sub
@@ -57,7 +58,7 @@ Partial Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Every settings, language and data path is built from this folder.
-        path_main = Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName.CodeBase)
+        path_main = Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location)
         ' settings.ini must exist and hold "lang=<value>" on its first line and "host=<value>" on
         ' its second. Each value is the text between the first and second "=". A line without "="
         ' makes arrs(1) fail.
@@ -117,7 +118,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuItem_eng_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_eng.Click
-        path_main = Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName.CodeBase)
+        path_main = Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location)
         Me.MenuItem_eng.Checked = True
         Me.MenuItem_ger.Checked = False
         Me.MenuItem_rus.Checked = False
@@ -134,7 +135,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuItem_ger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_ger.Click
-        path_main = Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName.CodeBase)
+        path_main = Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location)
         Me.MenuItem_eng.Checked = False
         Me.MenuItem_ger.Checked = True
         Me.MenuItem_rus.Checked = False
@@ -148,7 +149,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuItem_rus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_rus.Click
-        path_main = Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName.CodeBase)
+        path_main = Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location)
         Me.MenuItem_eng.Checked = False
         Me.MenuItem_ger.Checked = False
         Me.MenuItem_rus.Checked = True

@@ -1,0 +1,57 @@
+Public Class MainWindowTests
+    Private ReadOnly settings As String = Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "settings.ini")
+
+    <Fact>
+    Sub StartsWithTheMenusOfItsLanguageFile()
+        Dim f As Form1 = Ui.Main()
+        Assert.Equal("File", f.MenuItem_file.Text)
+        Assert.Equal("Update results from internet", f.MenuItem_update.Text)
+        Assert.Equal("Russia - Premier League", f.MenuItem_rus_champ.Text)
+        Assert.Equal("Cup format", f.MenuItem_cup_format.Text)
+        Assert.True(f.MenuItem_eng.Checked)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Sub ChangingTheLanguageRelabelsTheMenusAndKeepsTheHost()
+        Dim saved As Byte() = File.ReadAllBytes(settings)
+        Dim f As Form1 = Ui.Main()
+        Try
+            f.MenuItem_ger.PerformClick()
+            Assert.Equal("Datei", f.MenuItem_file.Text)
+            Assert.Equal("Pokalformat", f.MenuItem_cup_format.Text)
+            Assert.True(f.MenuItem_ger.Checked AndAlso Not f.MenuItem_eng.Checked)
+            Assert.Equal({"lang=german", "host=http://127.0.0.1:8080/"}, File.ReadAllLines(settings))
+            f.MenuItem_rus.PerformClick()
+            Assert.Equal("Файл", f.MenuItem_file.Text)
+            Assert.True(f.MenuItem_rus.Checked AndAlso Not f.MenuItem_ger.Checked)
+            Assert.Equal({"lang=russian", "host=http://127.0.0.1:8080/"}, File.ReadAllLines(settings))
+        Finally
+            File.WriteAllBytes(settings, saved)
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub AboutShowsItsHeadingAndCloses()
+        Dim f As Form1 = Ui.Main()
+        Dim heading As String = Nothing
+        Ui.Answer(Of frmAbout)(Sub(a)
+                                   heading = a.Label7.Text
+                                   a.MenuItem1.PerformClick()
+                               End Sub)
+        Ui.Run(Sub() f.MenuItem_about.PerformClick())
+        Assert.Equal("About...", heading)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Sub ExitEndsTheProgram()
+        Dim f As Form1 = Ui.Main()
+        f.MenuItem_exit.PerformClick()
+        Assert.False(f.Visible)
+        f = Ui.Main()
+        f.Close()
+        Assert.False(f.Visible)
+    End Sub
+End Class

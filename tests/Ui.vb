@@ -1,0 +1,84 @@
+''' <summary>
+''' Drives the program as a user would. ShowDialog, MsgBox and InputBox block, so the steps that
+''' answer them run from a timer, one step each time the window it waits for is on top.
+''' </summary>
+Module Ui
+    Private ReadOnly program As String = Path.GetDirectoryName(GetType(Form1).Assembly.Location)
+    Private steps As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
+    Private failure As Exception
+    Public Messages As New List(Of String)
+
+    ''' <summary>A copy of the program's folder (settings, languages, data, images) to work on.</summary>
+    Function CopyProgram() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "allSoccer_" & Guid.NewGuid().ToString("N"))
+        For Each f As String In Directory.GetFiles(program, "*", SearchOption.AllDirectories)
+            Dim rel As String = f.Substring(program.Length + 1)
+            If rel.Contains("/") OrElse rel = "settings.ini" Then
+                Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(dir, rel)))
+                File.Copy(f, Path.Combine(dir, rel))
+            End If
+        Next
+        Return dir
+    End Function
+
+    ''' <summary>The main window as Main builds it, working on a fresh copy of the program's data.</summary>
+    Function Main() As Form1
+        Dim f As New Form1
+        f.Show()
+        f.path_main = CopyProgram()
+        Return f
+    End Function
+
+    ''' <summary>Acts on the next window of type T that is on top.</summary>
+    Sub Answer(Of T As Form)(ByVal act As Action(Of T))
+        steps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
+                      Function(f As Form) TypeOf f Is T, Sub(f As Form) act(CType(f, T))))
+    End Sub
+
+    ''' <summary>Answers the next message box (its text is kept in Messages) or input box.</summary>
+    Sub Reply(ByVal result As DialogResult, Optional ByVal input As String = Nothing)
+        steps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
+            Function(f As Form) f.GetType().Name = "MessageBoxForm" OrElse f.GetType() Is GetType(Form),
+            Sub(f As Form)
+                If f.GetType() Is GetType(Form) Then
+                    f.Controls.OfType(Of TextBox)().First().Text = input
+                Else
+                    Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                End If
+                f.DialogResult = result
+            End Sub))
+    End Sub
+
+    ''' <summary>Runs an action that opens windows, answering them with the queued steps.</summary>
+    Sub Run(ByVal action As Action)
+        failure = Nothing
+        Messages.Clear()
+        Dim started As Date = Now
+        Dim timer As New Timer With {.Interval = 150}
+        AddHandler timer.Tick, Sub()
+                                   Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                                   If top Is Nothing Then Return
+                                   If failure Is Nothing AndAlso steps.Count > 0 AndAlso (Now - started).TotalSeconds < 60 Then
+                                       If Not steps.Peek().Key(top) Then Return
+                                       Try
+                                           steps.Dequeue().Value.Invoke(top)
+                                       Catch ex As Exception
+                                           failure = ex
+                                       End Try
+                                   Else
+                                       If failure Is Nothing Then failure = New Exception("no step for " & top.GetType().Name & " " & top.Text)
+                                       top.DialogResult = DialogResult.Cancel
+                                   End If
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+        Dim left As Integer = steps.Count
+        steps.Clear()
+        If failure IsNot Nothing Then Throw New Exception("a step failed", failure)
+        Assert.Equal(0, left)
+    End Sub
+End Module
