@@ -506,7 +506,7 @@ Partial Public Class frmCL
             If cup_type = "international" Then
                 ' The flag file name is the team name in lower case with ".gif" appended. If the
                 ' file is missing, the Bitmap constructor throws.
-                ImageList_flags.Images.Add(New Bitmap(path_main & "\images\flags\" & result_table(i, 1).ToLower & ".gif"))
+                ImageList_flags.Images.Add(New Bitmap(path_main & "/images/flags/" & result_table(i, 1).ToLower & ".gif"))
                 newITEM = New ListViewItem(result_table(i, 1))
                 newITEM.ImageIndex = i - 1
                 ListView_group.Items.Add(newITEM)

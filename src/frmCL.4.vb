@@ -112,8 +112,8 @@ Partial Public Class frmCL
 
             Next
 
-            PictureBox_home_flag_playoff.Image = New Bitmap(path_main & "\images\flags\" & ListView_playoff.Items(sel_knock_match).SubItems(1).Text.ToLower & ".gif")
-            PictureBox_away_flag_playoff.Image = New Bitmap(path_main & "\images\flags\" & ListView_playoff.Items(sel_knock_match).SubItems(3).Text.ToLower & ".gif")
+            PictureBox_home_flag_playoff.Image = New Bitmap(path_main & "/images/flags/" & ListView_playoff.Items(sel_knock_match).SubItems(1).Text.ToLower & ".gif")
+            PictureBox_away_flag_playoff.Image = New Bitmap(path_main & "/images/flags/" & ListView_playoff.Items(sel_knock_match).SubItems(3).Text.ToLower & ".gif")
 
         End If
 
@@ -301,8 +301,8 @@ Partial Public Class frmCL
             home_temp = Groups.Tables(0).Rows.Item(ComboBox_match.SelectedIndex).Item(0)
             away_temp = Groups.Tables(0).Rows.Item(ComboBox_match.SelectedIndex).Item(1)
 
-            PictureBox_home_flag_group.Image = New Bitmap(path_main & "\images\flags\" & home_temp.ToLower & ".gif")
-            PictureBox_away_flag_group.Image = New Bitmap(path_main & "\images\flags\" & away_temp.ToLower & ".gif")
+            PictureBox_home_flag_group.Image = New Bitmap(path_main & "/images/flags/" & home_temp.ToLower & ".gif")
+            PictureBox_away_flag_group.Image = New Bitmap(path_main & "/images/flags/" & away_temp.ToLower & ".gif")
 
         End If
 

@@ -176,7 +176,7 @@ Partial Public Class frmCL
                 PictureBox_flag.Visible = True
                 ' The flag file is named after the team in lower case, with .gif, under
                 ' images\flags. It must exist, or the Bitmap cannot be created.
-                PictureBox_flag.Image = New Bitmap(path_main & "\images\flags\" & ComboBox_team.Text.ToLower() & ".gif")
+                PictureBox_flag.Image = New Bitmap(path_main & "/images/flags/" & ComboBox_team.Text.ToLower() & ".gif")
             End If
         Else
             ' Club cups have no flags, so the picture is hidden.

@@ -126,8 +126,8 @@ Public Class frmInfo
 
             ' The flag file is named after the lower-cased team code, so it has to be loaded
             ' before the loop below replaces the code with the country name.
-            PictureBox_home.Image = New System.Drawing.Bitmap(path_main & "\images\flags\" & home_team.ToLower & ".gif")
-            PictureBox_away.Image = New System.Drawing.Bitmap(path_main & "\images\flags\" & away_team.ToLower & ".gif")
+            PictureBox_home.Image = New System.Drawing.Bitmap(path_main & "/images/flags/" & home_team.ToLower & ".gif")
+            PictureBox_away.Image = New System.Drawing.Bitmap(path_main & "/images/flags/" & away_team.ToLower & ".gif")
 
             For i = 0 To country_count - 1
                 If country_list(i, 0) = home_team Then
@@ -179,7 +179,7 @@ Public Class frmInfo
         PictureBox_away.Image = Nothing
 
         ' load cards.gif
-        PictureBox_cards.Image = New System.Drawing.Bitmap(path_main & "\images" & "\" & "cards.gif")
+        PictureBox_cards.Image = New System.Drawing.Bitmap(path_main & "/images" & "/" & "cards.gif")
 
         ' load lang
         lang_xml = path_main & "\lang" & "\" & lang & ".xml"

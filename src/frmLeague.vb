@@ -92,12 +92,12 @@ Public Class frmLeague
         If champ_name <> "" Then
             ' Image names come from the country in lower case. A missing file makes the Bitmap
             ' constructor throw.
-            Me.PictureBox1.Image = New Bitmap(path_main & "\images\flags\" & champ_name.ToLower & ".gif")
+            Me.PictureBox1.Image = New Bitmap(path_main & "/images/flags/" & champ_name.ToLower & ".gif")
             If league_type = "system" Then
-                Me.PictureBox4.Image = New Bitmap(path_main & "\images\" & champ_name.ToLower & "_emblem.gif")
+                Me.PictureBox4.Image = New Bitmap(path_main & "/images/" & champ_name.ToLower & "_emblem.gif")
             End If
             If league_type = "user" Then
-                Me.PictureBox4.Image = New Bitmap(path_main & "\images\user_league.gif")
+                Me.PictureBox4.Image = New Bitmap(path_main & "/images/user_league.gif")
             End If
         End If
     End Sub

@@ -29,7 +29,7 @@ Partial Public Class frmUpdate
 
         '  REGULAR LOAD
         once = False
-        PictureBox1.Image = New Bitmap(path_main & "\images\update.gif")
+        PictureBox1.Image = New Bitmap(path_main & "/images/update.gif")
         ListView1.Font = New Font("Verdana", 8.25, FontStyle.Regular)
         ListView1.Items.Clear()
         Button_download.Visible = False

@@ -108,8 +108,8 @@ Partial Public Class frm_options
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ListView1.Font = New Font("Verdana", 8.25, FontStyle.Regular)
         ListView2.Font = New Font("Verdana", 8.25, FontStyle.Regular)
-        PictureBox_ico.Image = New System.Drawing.Bitmap(path_main & "\images\red_flag.gif")
-        PictureBox_ico1.Image = New System.Drawing.Bitmap(path_main & "\images\red_flag.gif")
+        PictureBox_ico.Image = New System.Drawing.Bitmap(path_main & "/images/red_flag.gif")
+        PictureBox_ico1.Image = New System.Drawing.Bitmap(path_main & "/images/red_flag.gif")
         lang_xml = path_main & "\lang\" & lang & ".xml"
         loadXMLData_lang()
         ' Labels are read by column position from the first row of the second table, so the
