@@ -47,11 +47,22 @@ Public Class MainWindowTests
 
     <Fact>
     Sub ExitEndsTheProgram()
-        Dim f As Form1 = Ui.Main()
-        f.MenuItem_exit.PerformClick()
-        Assert.False(f.Visible)
-        f = Ui.Main()
-        f.Close()
-        Assert.False(f.Visible)
+        ' Exit ends the message loop of its thread, so it runs on a thread of its own.
+        Dim err As Exception = Nothing
+        Dim t As New Threading.Thread(Sub()
+                                          Try
+                                              Dim f As Form1 = Ui.Main()
+                                              f.MenuItem_exit.PerformClick()
+                                              Assert.False(f.Visible)
+                                              f = Ui.Main()
+                                              f.Close()
+                                              Assert.False(f.Visible)
+                                          Catch ex As Exception
+                                              err = ex
+                                          End Try
+                                      End Sub)
+        t.Start()
+        t.Join()
+        If err IsNot Nothing Then Throw err
     End Sub
 End Class

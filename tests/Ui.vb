@@ -23,10 +23,21 @@ Module Ui
 
     ''' <summary>The main window as Main builds it, working on a fresh copy of the program's data.</summary>
     Function Main() As Form1
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
         Dim f As New Form1
         f.Show()
         f.path_main = CopyProgram()
         Return f
+    End Function
+
+    ''' <summary>Clicks a control that has no PerformClick, such as a PictureBox.</summary>
+    Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>The texts of a list row, joined by spaces.</summary>
+    Function Row(ByVal lv As ListView, ByVal i As Integer) As String
+        Return String.Join(" ", lv.Items(i).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text))
     End Function
 
     ''' <summary>Acts on the next window of type T that is on top.</summary>
@@ -70,11 +81,14 @@ Module Ui
                                        top.DialogResult = DialogResult.Cancel
                                    End If
                                End Sub
+        Dim crash As Threading.ThreadExceptionEventHandler = Sub(o, e) failure = If(failure, e.Exception)
+        AddHandler Application.ThreadException, crash
         timer.Start()
         Try
             action()
         Finally
             timer.Dispose()
+            RemoveHandler Application.ThreadException, crash
         End Try
         Dim left As Integer = steps.Count
         steps.Clear()
