@@ -46,4 +46,174 @@ Public Class LeagueTests
         Assert.Equal({"1 Inter 4 3 0 1 7-5 9", "2 Milan 3 1 1 1 3-3 4", "3 Roma 4 1 1 2 6-7 4", "4 Juventus 3 0 2 1 2-3 2",
                       "1 Inter 4 3 0 1 7-5 9", "2 Roma 4 1 1 2 6-7 6", "3 Milan 3 1 1 1 3-3 4", "4 Juventus 3 0 2 1 2-3 -1"}, table)
     End Sub
+
+    <Fact>
+    Sub MatchdaysListTheirMatchesAndDates()
+        Dim days As Integer, first As String = "", fourth As New List(Of String)
+        Italy(Sub(l)
+                  l.TabControl1.SelectedIndex = 1
+                  days = l.ComboBox1.Items.Count
+                  first = l.Label3.Text & " " & Ui.Row(l.ListView2, 0)
+                  l.ComboBox1.SelectedIndex = 3
+                  For i As Integer = 0 To l.ListView2.Items.Count - 1 : fourth.Add(Ui.Row(l.ListView2, i)) : Next
+              End Sub)
+        Ui.Run(Sub() main.MenuItem_italy_champ.PerformClick())
+        Assert.Equal(6, days)
+        Assert.Equal("2005-09-04 Inter 2 - 1 Roma", first)
+        Assert.Equal({"Roma 3 - 1 Inter", "Juventus ... - ... Milan"}, fourth)
+    End Sub
+
+    <Fact>
+    Sub ScoreIsSavedToTheFileCountedAndReset()
+        Dim juventus As String = "", saved As String = "", reset As String = ""
+        Italy(Sub(l)
+                  l.TabControl1.SelectedIndex = 1
+                  l.ComboBox1.SelectedIndex = 3
+                  l.ListView2.Items(1).Selected = True
+                  l.NumericUpDown1.Value = 2
+                  l.NumericUpDown2.Value = 1
+                  Ui.Click(l.PictureBox2)
+                  saved = Lines("italy_2005-2006.txt")(14)
+                  l.TabControl1.SelectedIndex = 0
+                  juventus = Ui.Row(l.ListView1, 1)
+                  l.TabControl1.SelectedIndex = 1
+                  l.ComboBox1.SelectedIndex = 3
+                  l.ListView2.Items(1).Selected = True
+                  l.MenuItem8.PerformClick()
+                  reset = Lines("italy_2005-2006.txt")(14)
+              End Sub)
+        Ui.Run(Sub() main.MenuItem_italy_champ.PerformClick())
+        Assert.Equal("8;4;2005-09-25;Juventus;Milan;2;1", saved)
+        Assert.Equal("2 Juventus 4 1 2 1 4-4 5", juventus)
+        Assert.Equal("8;4;2005-09-25;Juventus;Milan;...;...", reset)
+    End Sub
+
+    <Fact>
+    Sub TeamTabShowsFixturesAndStatisticsWithPosition()
+        Dim fixtures As Integer, stats As String = ""
+        Italy(Sub(l)
+                  l.TabControl1.SelectedIndex = 2
+                  l.ComboBox2.SelectedIndex = l.ComboBox2.Items.IndexOf("Roma")
+                  fixtures = l.ListView3.Items.Count
+                  l.ComboBox3.SelectedIndex = 1
+                  stats = String.Join("|", l.Label19.Text, l.Label18.Text, l.Label17.Text, l.Label16.Text, l.Label15.Text, l.Label14.Text, l.Label13.Text)
+              End Sub)
+        Ui.Run(Sub() main.MenuItem_italy_champ.PerformClick())
+        Assert.Equal(6, fixtures)
+        Assert.Equal("3 (4 pts)|4|1 (25%)|1 (25%)|2 (50%)|6 (1.5)|7 (1.75)", stats)
+    End Sub
+
+    <Fact>
+    Sub LeagueTabShowsTheShares()
+        Dim stats As String = ""
+        Italy(Sub(l)
+                  l.TabControl1.SelectedIndex = 3
+                  stats = String.Join("|", l.Label28.Text, l.Label29.Text, l.Label30.Text, l.Label31.Text, l.Label32.Text, l.Label33.Text, l.Label34.Text)
+              End Sub)
+        Ui.Run(Sub() main.MenuItem_italy_champ.PerformClick())
+        Assert.Equal("7|3 (42.86%)|2 (28.57%)|2 (28.57%)|18 (2.57)|9 (1.29)|9 (1.29)", stats)
+    End Sub
+
+    <Fact>
+    Sub OptionsChangeStartPointsAndPointsPerResult()
+        Dim teams As String(), header As String = "", top As String = ""
+        Italy(Sub(l)
+                  Ui.Answer(Of frm_options)(Sub(o)
+                                                o.ListView1.Items(1).Selected = True
+                                                o.MenuItem_change.PerformClick()
+                                                teams = Lines("italy_2005-2006.txt")
+                                                o.MenuItem_change.PerformClick()
+                                                o.TabControl1.SelectedIndex = 1
+                                                o.ListView2.Items(0).Selected = True
+                                                o.MenuItem_change1.PerformClick()
+                                                header = Lines("italy_2005-2006.txt")(0)
+                                                o.MenuItem1.PerformClick()
+                                            End Sub)
+                  Ui.Reply(DialogResult.OK, "none")
+                  Ui.Reply(DialogResult.OK, "-3")
+                  Ui.Reply(DialogResult.OK, "2")
+                  l.MenuItem_options.PerformClick()
+                  l.ComboBox_season.SelectedIndex = 1
+                  top = Ui.Row(l.ListView1, 0) & "|" & Ui.Row(l.ListView1, 3)
+              End Sub)
+        Ui.Run(Sub() main.MenuItem_italy_champ.PerformClick())
+        Assert.Equal("Juventus;0", teams(3))
+        Assert.Equal("Juventus;-3", Lines("italy_2005-2006.txt")(3))
+        Assert.Equal("Italy;Serie A;2005-2006;w=2;d=1;l=0", header)
+        Assert.Equal("1 Inter 4 3 0 1 7-5 6|4 Juventus 3 0 2 1 2-3 -1", top)
+    End Sub
+
+    <Fact>
+    Sub DetailsAddEditAndRemoveEventsOfAMatch()
+        Dim shown As Integer, added, edited As String(), refused As String() = Nothing
+        Dim details As String = leagues & "details/italy_2005-2006.txt"
+        Italy(Sub(l)
+                  l.TabControl1.SelectedIndex = 1
+                  l.ListView2.Items(0).Selected = True
+                  Ui.Answer(Of frmInfo)(Sub(d)
+                                            shown = d.ListView_details.Items.Count
+                                            d.MenuItem_add.PerformClick()
+                                            d.Button_ok.PerformClick()
+                                            refused = File.ReadAllLines(details)
+                                            d.TextBox_minute.Text = "50"
+                                            d.TextBox_player.Text = "New Player"
+                                            d.ComboBox_team.SelectedIndex = 1
+                                            d.ComboBox_event.SelectedIndex = 1
+                                            d.Button_ok.PerformClick()
+                                            added = File.ReadAllLines(details)
+                                            d.ListView_details.Items(0).Selected = True
+                                            d.MenuItem_edit.PerformClick()
+                                            d.TextBox_player.Text = "Other Player"
+                                            d.Button_ok.PerformClick()
+                                            edited = File.ReadAllLines(details)
+                                            d.ListView_details.Items(1).Selected = True
+                                            d.MenuItem_remove.PerformClick()
+                                            d.MenuItem_close.PerformClick()
+                                        End Sub)
+                  Ui.Reply(DialogResult.OK)
+                  l.MenuItem_details.PerformClick()
+              End Sub)
+        Ui.Run(Sub() main.MenuItem_italy_champ.PerformClick())
+        Assert.Equal(4, shown)
+        Assert.Equal("Please fill in all fields.", Ui.Messages.Single())
+        Assert.Equal(20, refused.Length)
+        Assert.Contains("2;50;New Player;yc", added.Take(7))
+        Assert.Equal("1;12;Other Player;g", edited(2))
+        Dim final As String() = File.ReadAllLines(details)
+        Assert.Equal(20, final.Length)
+        Assert.DoesNotContain("2;30;Away Player B;yc", final)
+    End Sub
+
+    <Fact>
+    Sub DeleteRemovesTheSeasonAndItsDetails()
+        Dim seasons As Integer = -1
+        Italy(Sub(l)
+                  Ui.Reply(DialogResult.Yes)
+                  Ui.Reply(DialogResult.OK)
+                  l.MenuItem4.PerformClick()
+                  l.ComboBox_champs.SelectedIndex = l.ComboBox_champs.Items.IndexOf("Italy - Serie A")
+                  seasons = l.ComboBox_season.Items.Count
+              End Sub, 0)
+        Ui.Run(Sub() main.MenuItem_italy_champ.PerformClick())
+        Assert.Equal({"Do you really want to delete this season?", "The season has been deleted."}, Ui.Messages)
+        Assert.False(File.Exists(leagues & "italy_2004-2005.txt"))
+        Assert.False(File.Exists(leagues & "details/italy_2004-2005.txt"))
+        Assert.True(File.Exists(leagues & "italy_2005-2006.txt"))
+        Assert.Equal(1, seasons)
+    End Sub
+
+    <Fact>
+    Sub UserLeagueOpensLikeABuiltInOne()
+        Dim champ As String = "", top As String = ""
+        Ui.Answer(Of frmLeague)(Sub(l)
+                                    l.ComboBox_champs.SelectedIndex = 0
+                                    champ = l.ComboBox_champs.Text
+                                    l.ComboBox_season.SelectedIndex = 0
+                                    top = Ui.Row(l.ListView1, 0)
+                                    l.MenuItem7.PerformClick()
+                                End Sub)
+        Ui.Run(Sub() main.MenuItem_league_format.PerformClick())
+        Assert.Equal("Ukraine - Vyshcha Liha", champ)
+        Assert.Equal("1 Dynamo 4 3 0 1 7-5 6", top)
+    End Sub
 End Class

@@ -64,35 +64,49 @@ Module Ui
     Sub Run(ByVal action As Action)
         failure = Nothing
         Messages.Clear()
-        Dim started As Date = Now
-        Dim timer As New Timer With {.Interval = 150}
-        AddHandler timer.Tick, Sub()
-                                   Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
-                                   If top Is Nothing Then Return
-                                   If failure Is Nothing AndAlso steps.Count > 0 AndAlso (Now - started).TotalSeconds < 60 Then
-                                       If Not steps.Peek().Key(top) Then Return
-                                       Try
-                                           steps.Dequeue().Value.Invoke(top)
-                                       Catch ex As Exception
-                                           failure = ex
-                                       End Try
-                                   Else
-                                       If failure Is Nothing Then failure = New Exception("no step for " & top.GetType().Name & " " & top.Text)
-                                       top.DialogResult = DialogResult.Cancel
-                                   End If
-                               End Sub
+        started = Now
         Dim crash As Threading.ThreadExceptionEventHandler = Sub(o, e) failure = If(failure, e.Exception)
         AddHandler Application.ThreadException, crash
-        timer.Start()
         Try
-            action()
+            Answering(action)
         Finally
-            timer.Dispose()
             RemoveHandler Application.ThreadException, crash
         End Try
         Dim left As Integer = steps.Count
         steps.Clear()
         If failure IsNot Nothing Then Throw New Exception("a step failed", failure)
         Assert.Equal(0, left)
+    End Sub
+
+    Private started As Date
+
+    ''' <summary>
+    ''' A timer does not tick again while its own Tick runs (Mono), so each step gets a timer of
+    ''' its own for the windows it opens.
+    ''' </summary>
+    Private Sub Answering(ByVal action As Action)
+        Dim timer As New Timer With {.Interval = 150}
+        AddHandler timer.Tick, Sub()
+                                   Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                                   If top Is Nothing Then Return
+                                   If failure Is Nothing AndAlso steps.Count > 0 AndAlso (Now - started).TotalSeconds < 60 Then
+                                       If Not steps.Peek().Key(top) Then Return
+                                       Dim s As Action(Of Form) = steps.Dequeue().Value
+                                       Try
+                                           Answering(Sub() s(top))
+                                       Catch ex As Exception
+                                           failure = If(failure, ex)
+                                       End Try
+                                   Else
+                                       If failure Is Nothing Then failure = New Exception("no step for " & top.GetType().Name & " " & top.Text)
+                                       top.DialogResult = DialogResult.Cancel
+                                   End If
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
     End Sub
 End Module
