@@ -47,22 +47,21 @@ Public Class MainWindowTests
 
     <Fact>
     Sub ExitEndsTheProgram()
-        ' Exit ends the message loop of its thread, so it runs on a thread of its own.
-        Dim err As Exception = Nothing
-        Dim t As New Threading.Thread(Sub()
-                                          Try
-                                              Dim f As Form1 = Ui.Main()
-                                              f.MenuItem_exit.PerformClick()
-                                              Assert.False(f.Visible)
-                                              f = Ui.Main()
-                                              f.Close()
-                                              Assert.False(f.Visible)
-                                          Catch ex As Exception
-                                              err = ex
-                                          End Try
-                                      End Sub)
-        t.Start()
-        t.Join()
-        If err IsNot Nothing Then Throw err
+        ' Exit ends the message loop of the windows it knows, so it runs in a domain of its own.
+        Dim d As AppDomain = AppDomain.CreateDomain("exit", Nothing, New AppDomainSetup With {.ApplicationBase = Path.GetDirectoryName(GetType(Ui).Assembly.Location)})
+        Try
+            d.DoCallBack(AddressOf ExitAndClose)
+        Finally
+            AppDomain.Unload(d)
+        End Try
+    End Sub
+
+    Shared Sub ExitAndClose()
+        Dim f As Form1 = Ui.Main()
+        f.MenuItem_exit.PerformClick()
+        Assert.False(f.Visible)
+        f = Ui.Main()
+        f.Close()
+        Assert.False(f.Visible)
     End Sub
 End Class
