@@ -65,7 +65,7 @@ Public Class frmLeague_add
     End Sub
 
     Private Sub Hide_Match()
-        labelPlaceHolder.Visible = False
+        m_picker.Visible = False
         ComboBox_home.Visible = False
         ComboBox_away.Visible = False
         PictureBox2.Visible = False
@@ -75,7 +75,7 @@ Public Class frmLeague_add
     End Sub
 
     Private Sub Show_Match()
-        labelPlaceHolder.Visible = True
+        m_picker.Visible = True
         ComboBox_home.Visible = True
         ComboBox_away.Visible = True
         PictureBox2.Visible = True

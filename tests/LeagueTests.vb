@@ -4,7 +4,7 @@ Public Class LeagueTests
     Private ReadOnly leagues As String = main.path_main & "/data/leagues/"
 
     Sub Dispose() Implements IDisposable.Dispose
-        main.Dispose()
+        Ui.Sync(AddressOf main.Dispose)
     End Sub
 
     ''' <summary>Opens League > Italy, runs act on the league form, then closes it.</summary>

@@ -9,7 +9,7 @@ Public Class MainWindowTests
         Assert.Equal("Russia - Premier League", f.MenuItem_rus_champ.Text)
         Assert.Equal("Cup format", f.MenuItem_cup_format.Text)
         Assert.True(f.MenuItem_eng.Checked)
-        f.Dispose()
+        Ui.Sync(AddressOf f.Dispose)
     End Sub
 
     <Fact>
@@ -17,18 +17,18 @@ Public Class MainWindowTests
         Dim saved As Byte() = File.ReadAllBytes(settings)
         Dim f As Form1 = Ui.Main()
         Try
-            f.MenuItem_ger.PerformClick()
+            Ui.Sync(AddressOf f.MenuItem_ger.PerformClick)
             Assert.Equal("Datei", f.MenuItem_file.Text)
             Assert.Equal("Pokalformat", f.MenuItem_cup_format.Text)
             Assert.True(f.MenuItem_ger.Checked AndAlso Not f.MenuItem_eng.Checked)
             Assert.Equal({"lang=german", "host=http://127.0.0.1:8080/"}, File.ReadAllLines(settings))
-            f.MenuItem_rus.PerformClick()
+            Ui.Sync(AddressOf f.MenuItem_rus.PerformClick)
             Assert.Equal("Файл", f.MenuItem_file.Text)
             Assert.True(f.MenuItem_rus.Checked AndAlso Not f.MenuItem_ger.Checked)
             Assert.Equal({"lang=russian", "host=http://127.0.0.1:8080/"}, File.ReadAllLines(settings))
         Finally
             File.WriteAllBytes(settings, saved)
-            f.Dispose()
+            Ui.Sync(AddressOf f.Dispose)
         End Try
     End Sub
 
@@ -42,26 +42,23 @@ Public Class MainWindowTests
                                End Sub)
         Ui.Run(Sub() f.MenuItem_about.PerformClick())
         Assert.Equal("About...", heading)
-        f.Dispose()
+        Ui.Sync(AddressOf f.Dispose)
     End Sub
 
     <Fact>
     Sub ExitEndsTheProgram()
-        ' Exit ends the message loop of the windows it knows, so it runs in a domain of its own.
-        Dim d As AppDomain = AppDomain.CreateDomain("exit", Nothing, New AppDomainSetup With {.ApplicationBase = Path.GetDirectoryName(GetType(Ui).Assembly.Location)})
-        Try
-            d.DoCallBack(AddressOf ExitAndClose)
-        Finally
-            AppDomain.Unload(d)
-        End Try
-    End Sub
-
-    Shared Sub ExitAndClose()
         Dim f As Form1 = Ui.Main()
-        f.MenuItem_exit.PerformClick()
+        Ui.Sync(AddressOf f.MenuItem_exit.PerformClick)
         Assert.False(f.Visible)
         f = Ui.Main()
-        f.Close()
+        Ui.Sync(AddressOf f.Close)
         Assert.False(f.Visible)
+        ' Each DoEvents takes one of the quit messages that Exit and Close leave for the next
+        ' dialog's message loop.
+        Ui.Sync(Sub()
+                    For i As Integer = 1 To 10
+                        Application.DoEvents()
+                    Next
+                End Sub)
     End Sub
 End Class

@@ -23,17 +23,69 @@ Module Ui
 
     ''' <summary>The main window as Main builds it, working on a fresh copy of the program's data.</summary>
     Function Main() As Form1
-        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
-        Dim f As New Form1
-        f.Show()
-        f.path_main = CopyProgram()
-        Return f
+        Return Sync(Function()
+                        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+                        Dim f As New Form1
+                        f.Show()
+                        f.path_main = CopyProgram()
+                        Return f
+                    End Function)
     End Function
+
+    Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
+    Private uiThread As Threading.Thread
+
+    ''' <summary>
+    ''' Runs f on the one thread that owns every window of the tests: Mono's X11 driver crashes
+    ''' when windows are made and used from the several threads xunit runs tests on.
+    ''' </summary>
+    Function Sync(Of T)(ByVal f As Func(Of T)) As T
+        If Threading.Thread.CurrentThread Is uiThread Then Return f()
+        If uiThread Is Nothing Then
+            uiThread = New Threading.Thread(Sub()
+                                                For Each a As Action In work.GetConsumingEnumerable()
+                                                    a()
+                                                Next
+                                            End Sub) With {.IsBackground = True}
+            uiThread.Start()
+        End If
+        Dim result As T, err As Exception = Nothing
+        Using done As New Threading.ManualResetEventSlim()
+            work.Add(Sub()
+                         Try
+                             result = f()
+                         Catch ex As Exception
+                             err = ex
+                         End Try
+                         done.Set()
+                     End Sub)
+            done.Wait()
+        End Using
+        If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
+        Return result
+    End Function
+
+    Sub Sync(ByVal a As Action)
+        Sync(Function()
+                 a()
+                 Return True
+             End Function)
+    End Sub
 
     ''' <summary>Clicks a control that has no PerformClick, such as a PictureBox.</summary>
     Sub Click(ByVal c As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
+
+    ''' <summary>The first control of type T inside c.</summary>
+    Function Find(Of T As Control)(ByVal c As Control) As T
+        For Each x As Control In c.Controls
+            If TypeOf x Is T Then Return CType(x, T)
+            Dim inner As T = Find(Of T)(x)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
 
     ''' <summary>The texts of a list row, joined by spaces.</summary>
     Function Row(ByVal lv As ListView, ByVal i As Integer) As String
@@ -62,6 +114,10 @@ Module Ui
 
     ''' <summary>Runs an action that opens windows, answering them with the queued steps.</summary>
     Sub Run(ByVal action As Action)
+        Sync(Sub() RunHere(action))
+    End Sub
+
+    Private Sub RunHere(ByVal action As Action)
         failure = Nothing
         Messages.Clear()
         started = Now
