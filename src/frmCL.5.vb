@@ -427,6 +427,25 @@ Partial Public Class frmCL
         ComboBox_name_SelectedIndexChanged(sender, e)
     End Sub
 
+    Private Sub MenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
+        Dim msg As MsgBoxResult
+        ' 4 is MsgBoxStyle.YesNo and 6 is MsgBoxResult.Yes.
+        msg = MsgBox(delete_message, 4)
+        If msg = 6 Then
+            System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+            IO.File.Delete(path_to_data & "\" & file_to_edit)
+            Try
+                IO.File.Delete(path_to_data & "\" & "details" & "\" & file_to_edit)
+            Catch ex As Exception
+            End Try
+            ComboBox_name.Items.Clear()
+            ComboBox_name_SelectedIndexChanged(sender, e)
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            ' 64 is MsgBoxStyle.Information.
+            MsgBox(delete_ok_message, 64)
+        End If
+    End Sub
+
     Private Sub MenuItem_details_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem_details.Click
         Cursor.Current = Cursors.WaitCursor
         Dim away_name As String
