@@ -1144,6 +1144,11 @@ Partial Public Class frmCL_add
             End If
         Next
         sWriter.Close()
+        If Not (System.IO.File.Exists(path_to_data & "\details\" & file_to_edit)) Then
+            CreateDetailsFile()
+        Else
+            AddMatchDetails()
+        End If
         Cursor.Current = Cursors.Default
         ' The handler is called directly so the match list reloads even when reselecting the same
         ' round raises no event.
