@@ -168,7 +168,7 @@ Partial Public Class frmUpdate
     End Sub
 
     Private Function MainFolderPath(ByVal relativePath As String) As String
-        Dim baseDir As String = IO.Path.GetFullPath(path_main & "\").TrimEnd("\"c) & "\"
+        Dim baseDir As String = IO.Path.GetFullPath(path_main & "\").TrimEnd("\"c, "/"c) & IO.Path.DirectorySeparatorChar
         Dim target As String = IO.Path.GetFullPath(path_main & relativePath)
         If Not target.StartsWith(baseDir, StringComparison.OrdinalIgnoreCase) Then Return Nothing
         Return target
