@@ -1,11 +1,6 @@
 Public Class CupEditorTests
-    Implements IDisposable
-    Private main As Form1 = Ui.Main()
+    Inherits ProgramTest
     Private ReadOnly cups As String = main.path_main & "/data/cups/"
-
-    Sub Dispose() Implements IDisposable.Dispose
-        Ui.Sync(AddressOf main.Dispose)
-    End Sub
 
     Private Shared Sub AddRound(ByVal a As frmCL_add, ByVal name As String, ByVal phase As Integer, ByVal legs As Integer, ByVal kind As Integer)
         a.MenuItem_round_add.PerformClick()

@@ -1,11 +1,6 @@
 Public Class CupTests
-    Implements IDisposable
-    Private main As Form1 = Ui.Main()
+    Inherits ProgramTest
     Private ReadOnly cups As String = main.path_main & "/data/cups/"
-
-    Sub Dispose() Implements IDisposable.Dispose
-        Ui.Sync(AddressOf main.Dispose)
-    End Sub
 
     ''' <summary>Runs act on the cup form that a menu entry opens, on its first season, then closes it.</summary>
     Private Sub Cup(ByVal menu As MenuItem, ByVal act As Action(Of frmCL))

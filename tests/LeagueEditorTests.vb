@@ -1,11 +1,6 @@
 Public Class LeagueEditorTests
-    Implements IDisposable
-    Private main As Form1 = Ui.Main()
+    Inherits ProgramTest
     Private ReadOnly leagues As String = main.path_main & "/data/leagues/"
-
-    Sub Dispose() Implements IDisposable.Dispose
-        Ui.Sync(AddressOf main.Dispose)
-    End Sub
 
     ''' <summary>Sets the slot of a matchday to a date and teams, as the Apply picture does.</summary>
     Private Shared Sub Slot(ByVal a As frmLeague_add, ByVal matchday As Integer, ByVal slot As Integer, ByVal day As Date, ByVal home As String, ByVal away As String)

@@ -1,11 +1,6 @@
 Public Class LeagueTests
-    Implements IDisposable
-    Private main As Form1 = Ui.Main()
+    Inherits ProgramTest
     Private ReadOnly leagues As String = main.path_main & "/data/leagues/"
-
-    Sub Dispose() Implements IDisposable.Dispose
-        Ui.Sync(AddressOf main.Dispose)
-    End Sub
 
     ''' <summary>Opens League > Italy, runs act on the league form, then closes it.</summary>
     Private Sub Italy(ByVal act As Action(Of frmLeague), Optional ByVal season As Integer = 1)

@@ -166,3 +166,13 @@ Module Ui
         End Try
     End Sub
 End Module
+
+''' <summary>Each test starts from the main window on a fresh copy of the program's data.</summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+    Protected main As Form1 = Ui.Main()
+
+    Overridable Sub Dispose() Implements IDisposable.Dispose
+        Ui.Sync(AddressOf main.Dispose)
+    End Sub
+End Class

@@ -1,11 +1,10 @@
 Public Class UpdateTests
-    Implements IDisposable
-    Private main As Form1 = Ui.Main()
+    Inherits ProgramTest
     Private host As Process
 
-    Sub Dispose() Implements IDisposable.Dispose
+    Overrides Sub Dispose()
         If host IsNot Nothing Then host.Kill()
-        Ui.Sync(AddressOf main.Dispose)
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>Starts the update host's stand-in on a free port of this machine and points the program at it.</summary>
