@@ -142,6 +142,7 @@ Partial Public Class frmCL
         '
         'ComboBox_cup_type_name
         '
+        Me.ComboBox_cup_type_name.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_cup_type_name.Location = New System.Drawing.Point(104, 124)
         Me.ComboBox_cup_type_name.Size = New System.Drawing.Size(120, 21)
         '
@@ -207,6 +208,7 @@ Partial Public Class frmCL
         '
         'ComboBox_name
         '
+        Me.ComboBox_name.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_name.Location = New System.Drawing.Point(4, 6)
         Me.ComboBox_name.Size = New System.Drawing.Size(132, 21)
         '
@@ -226,6 +228,7 @@ Partial Public Class frmCL
         '
         'ComboBox_season
         '
+        Me.ComboBox_season.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_season.Location = New System.Drawing.Point(144, 6)
         Me.ComboBox_season.Size = New System.Drawing.Size(84, 21)
         '
@@ -239,6 +242,7 @@ Partial Public Class frmCL
         '
         'ComboBox_round
         '
+        Me.ComboBox_round.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_round.Location = New System.Drawing.Point(8, 40)
         Me.ComboBox_round.Size = New System.Drawing.Size(216, 21)
         '
@@ -317,6 +321,7 @@ Partial Public Class frmCL
         '
         'ComboBox_match
         '
+        Me.ComboBox_match.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_match.Location = New System.Drawing.Point(64, 102)
         Me.ComboBox_match.Size = New System.Drawing.Size(164, 21)
         '
@@ -577,6 +582,7 @@ Partial Public Class frmCL
         '
         'ComboBox_team
         '
+        Me.ComboBox_team.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_team.Location = New System.Drawing.Point(82, 8)
         Me.ComboBox_team.Size = New System.Drawing.Size(116, 21)
         '

@@ -339,6 +339,7 @@ Partial Public Class frmCL_add
         'ComboBox_roundtype
         '
         Me.ComboBox_roundtype.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ComboBox_roundtype.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_roundtype.Location = New System.Drawing.Point(112, 148)
         Me.ComboBox_roundtype.Size = New System.Drawing.Size(120, 21)
         '
@@ -352,6 +353,7 @@ Partial Public Class frmCL_add
         'ComboBox_matchtype
         '
         Me.ComboBox_matchtype.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ComboBox_matchtype.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_matchtype.Location = New System.Drawing.Point(112, 110)
         Me.ComboBox_matchtype.Size = New System.Drawing.Size(120, 21)
         '
@@ -365,6 +367,7 @@ Partial Public Class frmCL_add
         'ComboBox_phase
         '
         Me.ComboBox_phase.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ComboBox_phase.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_phase.Location = New System.Drawing.Point(80, 74)
         Me.ComboBox_phase.Size = New System.Drawing.Size(152, 21)
         '
@@ -453,6 +456,7 @@ Partial Public Class frmCL_add
         'ComboBox_select_round
         '
         Me.ComboBox_select_round.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ComboBox_select_round.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_select_round.Location = New System.Drawing.Point(68, 110)
         Me.ComboBox_select_round.Size = New System.Drawing.Size(164, 21)
         '
@@ -489,11 +493,13 @@ Partial Public Class frmCL_add
         '
         'ComboBox_home
         '
+        Me.ComboBox_home.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_home.Location = New System.Drawing.Point(8, 40)
         Me.ComboBox_home.Size = New System.Drawing.Size(104, 21)
         '
         'ComboBox_away
         '
+        Me.ComboBox_away.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_away.Location = New System.Drawing.Point(128, 40)
         Me.ComboBox_away.Size = New System.Drawing.Size(104, 21)
         '

@@ -290,12 +290,14 @@ Partial Class frmInfo
         'ComboBox_event
         '
         Me.ComboBox_event.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ComboBox_event.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_event.Location = New System.Drawing.Point(88, 128)
         Me.ComboBox_event.Size = New System.Drawing.Size(110, 21)
         '
         'ComboBox_team
         '
         Me.ComboBox_team.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ComboBox_team.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_team.Location = New System.Drawing.Point(88, 96)
         Me.ComboBox_team.Size = New System.Drawing.Size(136, 21)
         '

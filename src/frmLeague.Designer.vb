@@ -234,11 +234,13 @@ Partial Class frmLeague
         '
         'ComboBox_season
         '
+        Me.ComboBox_season.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_season.Location = New System.Drawing.Point(156, 2)
         Me.ComboBox_season.Size = New System.Drawing.Size(80, 21)
         '
         'ComboBox_champs
         '
+        Me.ComboBox_champs.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_champs.Location = New System.Drawing.Point(30, 2)
         Me.ComboBox_champs.Size = New System.Drawing.Size(118, 21)
         '
@@ -422,6 +424,7 @@ Partial Class frmLeague
         'ComboBox1
         '
         Me.ComboBox1.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox1.Location = New System.Drawing.Point(152, 3)
         Me.ComboBox1.Size = New System.Drawing.Size(40, 21)
         '
@@ -587,11 +590,13 @@ Partial Class frmLeague
         '
         'ComboBox3
         '
+        Me.ComboBox3.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox3.Location = New System.Drawing.Point(136, 8)
         Me.ComboBox3.Size = New System.Drawing.Size(92, 21)
         '
         'ComboBox2
         '
+        Me.ComboBox2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox2.Location = New System.Drawing.Point(8, 8)
         Me.ComboBox2.Size = New System.Drawing.Size(122, 21)
         '

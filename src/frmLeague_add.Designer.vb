@@ -98,6 +98,7 @@ Partial Public Class frmLeague_add
         'ComboBox_matchday
         '
         Me.ComboBox_matchday.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ComboBox_matchday.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_matchday.Location = New System.Drawing.Point(86, 52)
         Me.ComboBox_matchday.Size = New System.Drawing.Size(48, 21)
         '
@@ -124,12 +125,14 @@ Partial Public Class frmLeague_add
         'ComboBox_home
         '
         Me.ComboBox_home.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ComboBox_home.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_home.Location = New System.Drawing.Point(8, 216)
         Me.ComboBox_home.Size = New System.Drawing.Size(104, 21)
         '
         'ComboBox_away
         '
         Me.ComboBox_away.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ComboBox_away.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_away.Location = New System.Drawing.Point(128, 216)
         Me.ComboBox_away.Size = New System.Drawing.Size(104, 21)
         '
@@ -259,6 +262,7 @@ Partial Public Class frmLeague_add
         'ComboBox_select_champ
         '
         Me.ComboBox_select_champ.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ComboBox_select_champ.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_select_champ.Location = New System.Drawing.Point(112, 32)
         Me.ComboBox_select_champ.Size = New System.Drawing.Size(116, 21)
         '

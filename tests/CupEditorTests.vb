@@ -127,6 +127,30 @@ Public Class CupEditorTests
     End Sub
 
     <Fact>
+    Sub SecondMatchNeedsItsRoundPickedAgain()
+        Ui.Answer(Of frmCL)(Sub(c)
+                                c.ComboBox_season.SelectedIndex = 0
+                                Ui.Answer(Of frmCL_add)(Sub(a)
+                                                            AddMatch(a, "Final", #5/20/2006#, "Milan", "Porto")
+                                                            a.MenuItem_match_add.PerformClick()
+                                                            a.TextBox_home.Text = "Valencia"
+                                                            a.TextBox_away.Text = "Benfica"
+                                                            a.Button_ok_match.PerformClick()
+                                                            a.Button_cancel_match.PerformClick()
+                                                            a.MenuItem_close.PerformClick()
+                                                        End Sub)
+                                Ui.Reply(DialogResult.OK)
+                                c.MenuItem5.PerformClick()
+                                c.MenuItem_close.PerformClick()
+                            End Sub)
+        Ui.Run(AddressOf main.MenuItem_cl_champ.PerformClick)
+        Assert.Equal({"Please fill in all fields."}, Ui.Messages)
+        Dim lines As String() = File.ReadAllLines(cups & "cl/cl_2005-2006.txt")
+        Assert.Contains(";Milan;Porto;...;...", lines.Last())
+        Assert.DoesNotContain(lines, Function(x) x.Contains("Valencia"))
+    End Sub
+
+    <Fact>
     Sub EditedSeasonResetsAResult()
         Dim rounds As Integer
         Ui.Answer(Of frmCL)(Sub(c)

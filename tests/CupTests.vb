@@ -127,16 +127,21 @@ Public Class CupTests
 
     <Fact>
     Sub DeleteRemovesTheSeasonAndItsDetails()
-        Dim seasons As Integer = -1
+        Dim seasons As Integer = -1, season As String = Nothing, edit As Boolean = True
         Cup(main.MenuItem_cup_format, Sub(c)
                                           Ui.Reply(DialogResult.Yes)
                                           Ui.Reply(DialogResult.OK)
                                           c.MenuItem6.PerformClick()
                                           seasons = c.ComboBox_season.Items.Count
+                                          season = c.ComboBox_season.Text
+                                          GetType(MenuItem).GetMethod("OnPopup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c.MenuItem3, {EventArgs.Empty})
+                                          edit = c.MenuItem5.Enabled
                                       End Sub)
         Assert.Equal({"Do you really want to delete this season?", "The season has been deleted."}, Ui.Messages)
         Assert.Empty(Directory.GetFiles(cups & "users", "*.txt"))
         Assert.Empty(Directory.GetFiles(cups & "users/details", "*.txt"))
         Assert.Equal(0, seasons)
+        Assert.Equal("", season)
+        Assert.False(edit)
     End Sub
 End Class

@@ -116,7 +116,7 @@ Public Class LeagueTests
 
     <Fact>
     Sub OptionsChangeStartPointsAndPointsPerResult()
-        Dim teams As String(), header As String = "", top As String = ""
+        Dim teams As String(), header As String = "", top As String = "", stale As String = Nothing
         Italy(Sub(l)
                   Ui.Answer(Of frm_options)(Sub(o)
                                                 o.ListView1.Items(1).Selected = True
@@ -133,6 +133,9 @@ Public Class LeagueTests
                   Ui.Reply(DialogResult.OK, "-3")
                   Ui.Reply(DialogResult.OK, "2")
                   l.MenuItem_options.PerformClick()
+                  l.TabControl1.SelectedIndex = 2
+                  l.TabControl1.SelectedIndex = 0
+                  stale = l.ComboBox_season.Text & l.ListView1.Items.Count
                   l.ComboBox_season.SelectedIndex = 1
                   top = Ui.Row(l.ListView1, 0) & "|" & Ui.Row(l.ListView1, 3)
               End Sub)
@@ -140,6 +143,8 @@ Public Class LeagueTests
         Assert.Equal("Juventus;0", teams(3))
         Assert.Equal("Juventus;-3", Lines("italy_2005-2006.txt")(3))
         Assert.Equal("Italy;Serie A;2005-2006;w=2;d=1;l=0", header)
+        ' The lists are reloaded: no season is chosen, and the table of the old points is gone.
+        Assert.Equal("0", stale)
         Assert.Equal("1 Inter 4 3 0 1 7-5 6|4 Juventus 3 0 2 1 2-3 -1", top)
     End Sub
 
