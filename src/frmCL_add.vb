@@ -1038,7 +1038,6 @@ Partial Public Class frmCL_add
 
 			'Step3 - Remove match detail for all matches in removing round
 			If Not (System.IO.File.Exists(path_to_data & "\details\" & file_to_edit)) Then
-				Exit Sub
 			Else
 				Dim local As Integer
 				Dim a_matches() As String
@@ -1061,11 +1060,11 @@ Partial Public Class frmCL_add
 						End If
 					Next
 				End If
-				sel_index_match = -1
-				' Both indexes return to -1, so the context menus disable their commands until a
-				' new selection is made.
-				sel_index_round = -1
 			End If
+			sel_index_match = -1
+			' Both indexes return to -1, so the context menus disable their commands until a
+			' new selection is made.
+			sel_index_round = -1
 			Cursor.Current = Cursors.Default
 			once = False
 			ListView_match.Items.Clear()

@@ -127,6 +127,27 @@ Public Class CupEditorTests
     End Sub
 
     <Fact>
+    Sub RoundOfASeasonWithoutDetailsIsRemovedFromTheList()
+        Dim rounds As String = ""
+        Ui.Answer(Of frmCL)(Sub(c)
+                                Ui.Answer(Of frmCL_add)(Sub(a)
+                                                            AddRound(a, "Group A", 1, 0, 0)
+                                                            AddRound(a, "Final", 1, 0, 1)
+                                                            Pick(a, 0)
+                                                            a.MenuItem_remove_round.PerformClick()
+                                                            rounds = String.Join(",", a.ListView_round.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+                                                            a.MenuItem_close.PerformClick()
+                                                        End Sub)
+                                Ui.Reply(DialogResult.Yes)
+                                NewSeason(c, "Champions League", "2006-2007")
+                                c.MenuItem_close.PerformClick()
+                            End Sub)
+        Ui.Run(AddressOf main.MenuItem_cl_champ.PerformClick)
+        Assert.Equal("Final", rounds)
+        Assert.Equal({"Champions League;2006-2007;clubs", "[Final;playoff;1-leg match;final]"}, File.ReadAllLines(cups & "cl/cl_2006-2007.txt"))
+    End Sub
+
+    <Fact>
     Sub SecondMatchNeedsItsRoundPickedAgain()
         Ui.Answer(Of frmCL)(Sub(c)
                                 c.ComboBox_season.SelectedIndex = 0
