@@ -227,7 +227,7 @@ Partial Public Class frmCL
                 ReDim Preserve text_to_replace(number_of_lines)
                 ' The rebuilt line is id;column 0;home code;away code;home score;away score, so
                 ' the ListView columns must keep this order.
-                text_to_replace(number_of_lines) = ListView_playoff.Items(sel_knock_match).SubItems(4).Text & ";" & ListView_playoff.Items(sel_knock_match).SubItems(0).Text & ";" & ListView_playoff.Items(sel_knock_match).SubItems(1).Text & ";" & ListView_playoff.Items(sel_knock_match).SubItems(3).Text & ";" & NumericUpDown3.Value.ToString & ";" & NumericUpDown4.Value.ToString
+                text_to_replace(number_of_lines) = ListView_playoff.Items(sel_knock_match).SubItems(4).Text & ";" & ListView_playoff.Items(sel_knock_match).SubItems(0).Text & ";" & ListView_playoff.Items(sel_knock_match).SubItems(1).Text & ";" & ListView_playoff.Items(sel_knock_match).SubItems(3).Text & ";" & NumericUpDown3.Text & ";" & NumericUpDown4.Text
             End If
 
             strLine = s_r.ReadLine()
@@ -364,8 +364,8 @@ Partial Public Class frmCL
 
         ' Scores are stored in the DataSet first. The new line keeps the first four fields of the
         ' old line and puts in the two scores.
-        Groups.Tables(0).Rows.Item(ComboBox_match.SelectedIndex).Item(2) = NumericUpDown1.Value.ToString
-        Groups.Tables(0).Rows.Item(ComboBox_match.SelectedIndex).Item(3) = NumericUpDown2.Value.ToString
+        Groups.Tables(0).Rows.Item(ComboBox_match.SelectedIndex).Item(2) = NumericUpDown1.Text
+        Groups.Tables(0).Rows.Item(ComboBox_match.SelectedIndex).Item(3) = NumericUpDown2.Text
         text_to_replace(number_of_lines) = temp_str(0) & ";" & temp_str(1) & ";" & temp_str(2) & ";" & temp_str(3) & ";" & Groups.Tables(0).Rows.Item(ComboBox_match.SelectedIndex).Item(2) & ";" & Groups.Tables(0).Rows.Item(ComboBox_match.SelectedIndex).Item(3)
 
         strLine = s_r.ReadLine()

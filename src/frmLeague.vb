@@ -740,12 +740,12 @@ Public Class frmLeague
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         ' A value of -1 in either box saves the match as unplayed, with "..." in both score
         ' fields.
-        If Me.NumericUpDown1.Value.ToString = "-1" Or Me.NumericUpDown2.Value.ToString = "-1" Then
+        If Me.NumericUpDown1.Text = "-1" Or Me.NumericUpDown2.Text = "-1" Then
             dsGr.Tables(0).Rows(match).Item(2) = "..." 'res1
             dsGr.Tables(0).Rows(match).Item(3) = "..." 'res2
         Else
-            dsGr.Tables(0).Rows(match).Item(2) = Me.NumericUpDown1.Value.ToString 'res1
-            dsGr.Tables(0).Rows(match).Item(3) = Me.NumericUpDown2.Value.ToString 'res2
+            dsGr.Tables(0).Rows(match).Item(2) = Me.NumericUpDown1.Text 'res1
+            dsGr.Tables(0).Rows(match).Item(3) = Me.NumericUpDown2.Text 'res2
         End If
         Call Hide_Match()
         '----------Send data 

@@ -35,8 +35,8 @@ Public Class CupTests
                                         table = Rows(c.ListView_group)
                                         matches = c.ComboBox_match.Items.Count
                                         c.ComboBox_match.SelectedIndex = 4
-                                        c.NumericUpDown1.Value = 1
-                                        c.NumericUpDown2.Value = 1
+                                        c.NumericUpDown1.Text = "1"
+                                        c.NumericUpDown2.Text = "1"
                                         Ui.Click(c.PictureBox1)
                                         after = Rows(c.ListView_group)
                                     End Sub)
@@ -55,8 +55,8 @@ Public Class CupTests
                                         qualifying = Rows(c.ListView_playoff)
                                         c.ComboBox_round.SelectedIndex = 3
                                         c.ListView_playoff.Items(0).Selected = True
-                                        c.NumericUpDown3.Value = 2
-                                        c.NumericUpDown4.Value = 1
+                                        c.NumericUpDown3.Text = "2"
+                                        c.NumericUpDown4.Text = "1"
                                         Ui.Click(c.PictureBox3)
                                     End Sub)
         Assert.Equal({"2005-08-09 Everton 1-2 Villarreal 1", "2005-08-24 Villarreal 2-1 Everton 2"}, qualifying)

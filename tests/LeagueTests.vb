@@ -70,8 +70,8 @@ Public Class LeagueTests
                   l.TabControl1.SelectedIndex = 1
                   l.ComboBox1.SelectedIndex = 3
                   l.ListView2.Items(1).Selected = True
-                  l.NumericUpDown1.Value = 2
-                  l.NumericUpDown2.Value = 1
+                  l.NumericUpDown1.Text = "2"
+                  l.NumericUpDown2.Text = "1"
                   Ui.Click(l.PictureBox2)
                   saved = Lines("italy_2005-2006.txt")(14)
                   l.TabControl1.SelectedIndex = 0
