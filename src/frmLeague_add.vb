@@ -43,6 +43,9 @@ Public Class frmLeague_add
     ''' </summary>
     Private champs_info(0, 0) As String
     Private country_name, NameOfChamp As String
+    ''' <summary>Edit mode writes back the header's points per result and each team's start points.</summary>
+    Private points_per_result As String
+    Private start_points As New Dictionary(Of String, String)
     Public league_type As String
 
     ''' <summary>
@@ -245,6 +248,7 @@ Public Class frmLeague_add
             While line_main <> "[Calendar]"
                 ss = Split(line_main, ";")
                 ListBox_teams.Items.Add(ss(0))
+                start_points(ss(0)) = ss(1)
                 i += 1
                 line_main = reader.ReadLine()
             End While
@@ -261,6 +265,7 @@ Public Class frmLeague_add
             country_name = tmp(0)
             s_year = tmp(2)
             NameOfChamp = tmp(1)
+            points_per_result = String.Join(";", tmp, 3, tmp.Length - 3)
 
 
             '------ teams
@@ -767,10 +772,10 @@ Public Class frmLeague_add
             fs_country_season = New FileStream(path_edited, FileMode.Create, FileAccess.Write)
             fs = New StreamWriter(fs_country_season, System.Text.Encoding.Unicode)
 
-            fs.WriteLine(country_name & ";" & NameOfChamp & ";" & s_year & ";w=3;d=1;l=0")
+            fs.WriteLine(country_name & ";" & NameOfChamp & ";" & s_year & ";" & points_per_result)
             fs.WriteLine("[Teams, start points]")
             For i = 1 To ListBox_teams.Items.Count
-                fs.WriteLine(ListBox_teams.Items(i - 1) & ";0")
+                fs.WriteLine(ListBox_teams.Items(i - 1) & ";" & start_points(ListBox_teams.Items(i - 1)))
             Next
             fs.WriteLine("[Calendar]")
             For i = 1 To count_matches

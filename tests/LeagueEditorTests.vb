@@ -104,10 +104,19 @@ Public Class LeagueEditorTests
     End Sub
 
     <Fact>
-    Sub EditedSeasonIsRewrittenAndShown()
+    Sub EditedSeasonIsRewrittenWithItsPointsAndShown()
         Dim teams As Integer, shown As String = ""
         Ui.Answer(Of frmLeague)(Sub(l)
-                                    l.ComboBox_season.SelectedIndex = 1
+                                    l.ComboBox_season.SelectedIndex = 0
+                                    Ui.Answer(Of frm_options)(Sub(o)
+                                                                  o.TabControl1.SelectedIndex = 1
+                                                                  o.ListView2.Items(0).Selected = True
+                                                                  o.MenuItem_change1.PerformClick()
+                                                                  o.MenuItem1.PerformClick()
+                                                              End Sub)
+                                    Ui.Reply(DialogResult.OK, "2")
+                                    l.MenuItem_options.PerformClick()
+                                    l.ComboBox_season.SelectedIndex = 0
                                     Ui.Answer(Of frmLeague_add)(Sub(a)
                                                                     teams = a.ListBox_teams.Items.Count
                                                                     Slot(a, 6, 1, #10/9/2005#, "Roma", "Milan")
@@ -116,7 +125,7 @@ Public Class LeagueEditorTests
                                     Ui.Reply(DialogResult.OK)
                                     l.MenuItem3.PerformClick()
                                     l.ComboBox_champs.SelectedIndex = l.ComboBox_champs.Items.IndexOf("Italy - Serie A")
-                                    l.ComboBox_season.SelectedIndex = 1
+                                    l.ComboBox_season.SelectedIndex = 0
                                     l.TabControl1.SelectedIndex = 1
                                     l.ComboBox1.SelectedIndex = 5
                                     shown = Ui.Row(l.ListView2, 1)
@@ -125,7 +134,8 @@ Public Class LeagueEditorTests
         Ui.Run(Sub() main.MenuItem_italy_champ.PerformClick())
         Assert.Equal({"The season has been saved."}, Ui.Messages)
         Assert.Equal(4, teams)
-        Dim lines As String() = File.ReadAllLines(leagues & "italy_2005-2006.txt")
+        Dim lines As String() = File.ReadAllLines(leagues & "italy_2004-2005.txt")
+        Assert.Equal({"Italy;Serie A;2004-2005;w=2;d=1;l=0", "[Teams, start points]", "Inter;0", "Juventus;-3", "Milan;0", "Roma;2"}, lines.Take(6))
         Assert.Equal("1;1;2005-09-04;Inter;Roma;2;1", lines(7))
         Assert.Equal("12;6;10/09/2005;Roma;Milan;...;...", lines(18))
         Assert.Equal("Roma ... - ... Milan", shown)
