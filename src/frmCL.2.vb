@@ -768,6 +768,7 @@ Partial Public Class frmCL
         'frmCL
         '
         Me.Controls.Add(Me.TabControl1)
+        Me.ClientSize = New System.Drawing.Size(240, 268)
         Me.Menu = Me.MainMenu1
         Me.Text = "allSoccer"
 

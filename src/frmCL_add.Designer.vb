@@ -515,6 +515,7 @@ Partial Public Class frmCL_add
         Me.Controls.Add(Me.Label_season)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.Label_state)
+        Me.ClientSize = New System.Drawing.Size(240, 268)
         Me.Menu = Me.MainMenu1
         Me.Text = "allSoccer"
 

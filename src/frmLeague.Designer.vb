@@ -751,6 +751,7 @@ Partial Class frmLeague
         'frmLeague
         '
         Me.Controls.Add(Me.TabControl1)
+        Me.ClientSize = New System.Drawing.Size(240, 268)
         Me.Menu = Me.MainMenu1
         Me.Text = "allSoccer"
     End Sub

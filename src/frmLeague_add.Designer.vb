@@ -314,6 +314,7 @@ Partial Public Class frmLeague_add
         Me.Controls.Add(Me.Label_state_main)
         Me.Controls.Add(Me.Panel3)
         Me.Controls.Add(Me.PictureBox4)
+        Me.ClientSize = New System.Drawing.Size(240, 268)
         Me.Menu = Me.MainMenu1
         Me.Text = "allSoccer"
 

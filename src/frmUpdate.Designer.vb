@@ -63,14 +63,14 @@ Partial Public Class frmUpdate
         Me.Panel1.Size = New System.Drawing.Size(240, 1)
         Me.Button_get_list.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
         Me.Button_get_list.Location = New System.Drawing.Point(8, 208)
-        Me.Button_get_list.Size = New System.Drawing.Size(224, 20)
+        Me.Button_get_list.Size = New System.Drawing.Size(224, 22)
         Me.Button_get_list.Text = "Get updated list"
         Me.CheckBox1.Location = New System.Drawing.Point(8, 240)
         Me.CheckBox1.Size = New System.Drawing.Size(128, 20)
         Me.CheckBox1.Text = "with details file"
         Me.Button_download.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
         Me.Button_download.Location = New System.Drawing.Point(144, 240)
-        Me.Button_download.Size = New System.Drawing.Size(88, 20)
+        Me.Button_download.Size = New System.Drawing.Size(88, 22)
         Me.Button_download.Text = "Download"
         Me.Controls.Add(Me.Button_download)
         Me.Controls.Add(Me.CheckBox1)
@@ -79,6 +79,7 @@ Partial Public Class frmUpdate
         Me.Controls.Add(Me.PictureBox1)
         Me.Controls.Add(Me.ListView1)
         Me.Controls.Add(Me.Label1)
+        Me.ClientSize = New System.Drawing.Size(240, 268)
         Me.Menu = Me.MainMenu1
         Me.Text = "allSoccer"
 

@@ -144,6 +144,7 @@ Partial Public Class frm_options
         Me.ContextMenu2.MenuItems.Add(Me.MenuItem_change1)
         Me.MenuItem_change1.Text = "Change..."
         Me.Controls.Add(Me.TabControl1)
+        Me.ClientSize = New System.Drawing.Size(240, 268)
         Me.Menu = Me.MainMenu1
         Me.Text = "allSoccer"
 
