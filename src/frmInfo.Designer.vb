@@ -101,7 +101,7 @@ Partial Class frmInfo
         Me.Label_info.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold)
         Me.Label_info.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label_info.Location = New System.Drawing.Point(0, 15)
-        Me.Label_info.Size = New System.Drawing.Size(240, 16)
+        Me.Label_info.Size = New System.Drawing.Size(240, 15)
         Me.Label_info.Text = "Label_info"
         Me.Label_info.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
@@ -120,16 +120,16 @@ Partial Class frmInfo
         'Label_home_res
         '
         Me.Label_home_res.Font = New System.Drawing.Font("Verdana", 15.75!, System.Drawing.FontStyle.Bold)
-        Me.Label_home_res.Location = New System.Drawing.Point(80, 48)
-        Me.Label_home_res.Size = New System.Drawing.Size(32, 28)
+        Me.Label_home_res.Location = New System.Drawing.Point(80, 50)
+        Me.Label_home_res.Size = New System.Drawing.Size(32, 27)
         Me.Label_home_res.Text = "3"
         Me.Label_home_res.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
         'Label_away_res
         '
         Me.Label_away_res.Font = New System.Drawing.Font("Verdana", 15.75!, System.Drawing.FontStyle.Bold)
-        Me.Label_away_res.Location = New System.Drawing.Point(128, 48)
-        Me.Label_away_res.Size = New System.Drawing.Size(32, 28)
+        Me.Label_away_res.Location = New System.Drawing.Point(128, 50)
+        Me.Label_away_res.Size = New System.Drawing.Size(32, 27)
         Me.Label_away_res.Text = "0"
         Me.Label_away_res.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
@@ -146,7 +146,7 @@ Partial Class frmInfo
         Me.Label_home_team.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Bold)
         Me.Label_home_team.ForeColor = System.Drawing.Color.Blue
         Me.Label_home_team.Location = New System.Drawing.Point(8, 33)
-        Me.Label_home_team.Size = New System.Drawing.Size(104, 18)
+        Me.Label_home_team.Size = New System.Drawing.Size(104, 17)
         Me.Label_home_team.Text = "home"
         Me.Label_home_team.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
@@ -155,7 +155,7 @@ Partial Class frmInfo
         Me.Label_away_team.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Bold)
         Me.Label_away_team.ForeColor = System.Drawing.Color.Blue
         Me.Label_away_team.Location = New System.Drawing.Point(128, 33)
-        Me.Label_away_team.Size = New System.Drawing.Size(104, 18)
+        Me.Label_away_team.Size = New System.Drawing.Size(104, 17)
         Me.Label_away_team.Text = "away"
         '
         'MainMenu1
@@ -349,7 +349,7 @@ Partial Class frmInfo
         '
         Me.Label_champ_name.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold)
         Me.Label_champ_name.ForeColor = System.Drawing.Color.Gray
-        Me.Label_champ_name.Size = New System.Drawing.Size(240, 16)
+        Me.Label_champ_name.Size = New System.Drawing.Size(240, 15)
         Me.Label_champ_name.Text = "Label1"
         Me.Label_champ_name.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
@@ -368,7 +368,7 @@ Partial Class frmInfo
         Me.Label_round.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular)
         Me.Label_round.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label_round.Location = New System.Drawing.Point(40, 80)
-        Me.Label_round.Size = New System.Drawing.Size(192, 16)
+        Me.Label_round.Size = New System.Drawing.Size(192, 15)
         Me.Label_round.Text = "Label_round"
         '
         'PictureBox_cards
