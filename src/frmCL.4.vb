@@ -212,10 +212,9 @@ Partial Public Class frmCL
         strLine = s_r.ReadLine()
 
         ' Copies this round's lines and replaces only the line whose first field equals the match
-        ' id in column 4. In the last round temp_round_next is Nothing, and a VB string equals
-        ' Nothing when it is empty. The loop therefore ends at end of file or at the first blank
-        ' line.
-        Do Until strLine = temp_round_next
+        ' id in column 4. In the last round temp_round_next is Nothing, and String.Equals tells a
+        ' blank line from Nothing, so the loop ends at end of file, not at the first blank line.
+        Do Until String.Equals(strLine, temp_round_next)
             temp_str = Split(strLine, ";")
             If temp_str(0) <> ListView_playoff.Items(sel_knock_match).SubItems(4).Text Then
 
@@ -240,7 +239,7 @@ Partial Public Class frmCL
             ReDim Preserve text_to_replace(number_of_lines)
             text_to_replace(number_of_lines) = strLine
             strLine = s_r.ReadLine()
-            Do Until strLine = Nothing
+            Do Until strLine Is Nothing
                 number_of_lines = number_of_lines + 1
                 ReDim Preserve text_to_replace(number_of_lines)
                 text_to_replace(number_of_lines) = strLine
@@ -369,9 +368,9 @@ Partial Public Class frmCL
         text_to_replace(number_of_lines) = temp_str(0) & ";" & temp_str(1) & ";" & temp_str(2) & ";" & temp_str(3) & ";" & Groups.Tables(0).Rows.Item(ComboBox_match.SelectedIndex).Item(2) & ";" & Groups.Tables(0).Rows.Item(ComboBox_match.SelectedIndex).Item(3)
 
         strLine = s_r.ReadLine()
-        ' Uses the same end test as the knock-out save, so it stops at end of file or at the first
-        ' empty line.
-        Do Until strLine = Nothing
+        ' Uses the same end test as the knock-out save, so it stops at end of file; blank lines are
+        ' copied.
+        Do Until strLine Is Nothing
             number_of_lines = number_of_lines + 1
             ReDim Preserve text_to_replace(number_of_lines)
             text_to_replace(number_of_lines) = strLine

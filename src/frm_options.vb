@@ -193,9 +193,9 @@ Partial Public Class frm_options
         ' second read is the first line after it, so a team line always becomes exactly one line
         ' and the row count stays the same.
         inputString = strm.ReadLine()
-        ' In VB an empty string equals Nothing, so this stops at end of file and also at the first
-        ' blank line; nothing after that line is copied into the rewritten file.
-        Do While Not inputString = Nothing
+        ' Is Nothing stops only at end of file, so blank lines and what follows them are copied
+        ' into the rewritten file.
+        Do While Not inputString Is Nothing
             l = l + 1
             ReDim Preserve values(l)
             values(l) = inputString
@@ -286,7 +286,7 @@ Partial Public Class frm_options
             values(l) = chars(0) & ";" & chars(1) & ";" & chars(2) & ";" & chars(3) & ";" & chars(4) & ";l=" & new_points
         End If
         inputString = strm.ReadLine()
-        Do While Not inputString = Nothing
+        Do While Not inputString Is Nothing
             l = l + 1
             ReDim Preserve values(l)
             values(l) = inputString

@@ -12,6 +12,11 @@ Public Class CupTests
         Ui.Run(AddressOf menu.PerformClick)
     End Sub
 
+    ''' <summary>Puts a blank line and one more match line at the end of the Champions League season.</summary>
+    Private Sub BlankLineAtTheEnd()
+        File.AppendAllText(cups & "cl/cl_2005-2006.txt", vbCrLf & vbCrLf & "16;2006-05-24;Milan;Porto;...;...")
+    End Sub
+
     Private Shared Function Rows(ByVal lv As ListView) As String()
         Return Enumerable.Range(0, lv.Items.Count).Select(Function(i) Ui.Row(lv, i)).ToArray()
     End Function
@@ -30,6 +35,7 @@ Public Class CupTests
     <Fact>
     Sub GroupRoundShowsItsTableAndSavesAScore()
         Dim table As String() = Nothing, matches As Integer, after As String() = Nothing
+        BlankLineAtTheEnd()
         Cup(main.MenuItem_cl_champ, Sub(c)
                                         c.ComboBox_round.SelectedIndex = 1
                                         table = Rows(c.ListView_group)
@@ -45,14 +51,20 @@ Public Class CupTests
         Assert.Equal(6, matches)
         Assert.Equal("7;2005-09-25;Rapid Wien;Bayern;1;1", File.ReadAllLines(cups & "cl/cl_2005-2006.txt")(9))
         Assert.Equal("Bayern 3 1 1 1 4-4 4", after(1))
+        Assert.Equal({"", "16;2006-05-24;Milan;Porto;...;..."}, File.ReadAllLines(cups & "cl/cl_2005-2006.txt").Skip(20))
     End Sub
 
     <Fact>
     Sub KnockOutRoundListsItsMatchesAndSavesAScore()
         Dim qualifying As String() = Nothing
+        BlankLineAtTheEnd()
         Cup(main.MenuItem_cl_champ, Sub(c)
                                         c.ComboBox_round.SelectedIndex = 0
                                         qualifying = Rows(c.ListView_playoff)
+                                        c.ListView_playoff.Items(1).Selected = True
+                                        c.NumericUpDown3.Text = "3"
+                                        c.NumericUpDown4.Text = "0"
+                                        Ui.Click(c.PictureBox3)
                                         c.ComboBox_round.SelectedIndex = 3
                                         c.ListView_playoff.Items(0).Selected = True
                                         c.NumericUpDown3.Text = "2"
@@ -60,7 +72,9 @@ Public Class CupTests
                                         Ui.Click(c.PictureBox3)
                                     End Sub)
         Assert.Equal({"2005-08-09 Everton 1-2 Villarreal 1", "2005-08-24 Villarreal 2-1 Everton 2"}, qualifying)
-        Assert.Equal("15;2006-05-17;Barcelona;Arsenal;2;1", File.ReadAllLines(cups & "cl/cl_2005-2006.txt").Last())
+        Dim lines As String() = File.ReadAllLines(cups & "cl/cl_2005-2006.txt")
+        Assert.Equal("2;2005-08-24;Villarreal;Everton;3;0", lines(3))
+        Assert.Equal({"15;2006-05-17;Barcelona;Arsenal;2;1", "", "16;2006-05-24;Milan;Porto;...;..."}, lines.Skip(19))
     End Sub
 
     <Fact>

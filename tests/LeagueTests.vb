@@ -117,6 +117,7 @@ Public Class LeagueTests
     <Fact>
     Sub OptionsChangeStartPointsAndPointsPerResult()
         Dim teams As String(), header As String = "", top As String = "", stale As String = Nothing
+        File.AppendAllText(leagues & "italy_2005-2006.txt", vbCrLf & vbCrLf & "Note")
         Italy(Sub(l)
                   Ui.Answer(Of frm_options)(Sub(o)
                                                 o.ListView1.Items(1).Selected = True
@@ -143,6 +144,7 @@ Public Class LeagueTests
         Assert.Equal("Juventus;0", teams(3))
         Assert.Equal("Juventus;-3", Lines("italy_2005-2006.txt")(3))
         Assert.Equal("Italy;Serie A;2005-2006;w=2;d=1;l=0", header)
+        Assert.Equal({"", "Note"}, Lines("italy_2005-2006.txt").Skip(19))
         ' The lists are reloaded: no season is chosen, and the table of the old points is gone.
         Assert.Equal("0", stale)
         Assert.Equal("1 Inter 4 3 0 1 7-5 6|4 Juventus 3 0 2 1 2-3 -1", top)
