@@ -117,11 +117,11 @@ Partial Public Class frmCL
                         ' A score of "..." marks a match that has not been played.
                         If part_split(4) <> "..." Or part_split(5) <> "..." Then
                             home_matches = home_matches + 1
-                            If part_split(4) > part_split(5) Then
+                            If CInt(part_split(4)) > CInt(part_split(5)) Then
                                 home_wins = home_wins + 1
                             End If
-                            If part_split(4) = part_split(5) Then home_draws = home_draws + 1
-                            If part_split(4) < part_split(5) Then
+                            If CInt(part_split(4)) = CInt(part_split(5)) Then home_draws = home_draws + 1
+                            If CInt(part_split(4)) < CInt(part_split(5)) Then
                                 home_losts = home_losts + 1
                             End If
                             ' Goals are added up by position, not by team. Label32 gets all goals,
@@ -210,11 +210,11 @@ Partial Public Class frmCL
                         ' score.
                         If part_split(2) = ComboBox_team.Text Then
                             all_matches = all_matches + 1
-                            If part_split(4) > part_split(5) Then
+                            If CInt(part_split(4)) > CInt(part_split(5)) Then
                                 all_wins = all_wins + 1
                             End If
-                            If part_split(4) = part_split(5) Then all_draws = all_draws + 1
-                            If part_split(4) < part_split(5) Then
+                            If CInt(part_split(4)) = CInt(part_split(5)) Then all_draws = all_draws + 1
+                            If CInt(part_split(4)) < CInt(part_split(5)) Then
                                 all_losts = all_losts + 1
                             End If
                             all_goals_in = all_goals_in + CDbl(part_split(4))
@@ -225,11 +225,11 @@ Partial Public Class frmCL
                         ' team's own goals.
                         If part_split(3) = ComboBox_team.Text Then
                             all_matches = all_matches + 1
-                            If part_split(4) < part_split(5) Then
+                            If CInt(part_split(4)) < CInt(part_split(5)) Then
                                 all_wins = all_wins + 1
                             End If
-                            If part_split(4) = part_split(5) Then all_draws = all_draws + 1
-                            If part_split(4) > part_split(5) Then
+                            If CInt(part_split(4)) = CInt(part_split(5)) Then all_draws = all_draws + 1
+                            If CInt(part_split(4)) > CInt(part_split(5)) Then
                                 all_losts = all_losts + 1
                             End If
                             all_goals_in = all_goals_in + CDbl(part_split(5))

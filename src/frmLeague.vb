@@ -492,9 +492,9 @@ Public Class frmLeague
                 goals_total = goals_total + dsGr.Tables(0).Rows(i - 1).Item(2) + dsGr.Tables(0).Rows(i - 1).Item(3)
                 goals_home = goals_home + dsGr.Tables(0).Rows(i - 1).Item(2)
                 goals_away = goals_away + dsGr.Tables(0).Rows(i - 1).Item(3)
-                If dsGr.Tables(0).Rows(i - 1).Item(2) > dsGr.Tables(0).Rows(i - 1).Item(3) Then win_home_team = win_home_team + 1
-                If dsGr.Tables(0).Rows(i - 1).Item(2) = dsGr.Tables(0).Rows(i - 1).Item(3) Then draws = draws + 1
-                If dsGr.Tables(0).Rows(i - 1).Item(2) < dsGr.Tables(0).Rows(i - 1).Item(3) Then win_away_team = win_away_team + 1
+                If CInt(dsGr.Tables(0).Rows(i - 1).Item(2)) > CInt(dsGr.Tables(0).Rows(i - 1).Item(3)) Then win_home_team = win_home_team + 1
+                If CInt(dsGr.Tables(0).Rows(i - 1).Item(2)) = CInt(dsGr.Tables(0).Rows(i - 1).Item(3)) Then draws = draws + 1
+                If CInt(dsGr.Tables(0).Rows(i - 1).Item(2)) < CInt(dsGr.Tables(0).Rows(i - 1).Item(3)) Then win_away_team = win_away_team + 1
             End If
         Next i
         ' With no played match, zeros are shown and nothing is divided by the match count.

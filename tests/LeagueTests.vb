@@ -106,12 +106,14 @@ Public Class LeagueTests
     <Fact>
     Sub LeagueTabShowsTheShares()
         Dim stats As String = ""
+        File.WriteAllText(leagues & "italy_2005-2006.txt", File.ReadAllText(leagues & "italy_2005-2006.txt").Replace("Inter;Roma;2;1", "Inter;Roma;10;2"))
         Italy(Sub(l)
                   l.TabControl1.SelectedIndex = 3
                   stats = String.Join("|", l.Label28.Text, l.Label29.Text, l.Label30.Text, l.Label31.Text, l.Label32.Text, l.Label33.Text, l.Label34.Text)
               End Sub)
         Ui.Run(Sub() main.MenuItem_italy_champ.PerformClick())
-        Assert.Equal("7|3 (42.86%)|2 (28.57%)|2 (28.57%)|18 (2.57)|9 (1.29)|9 (1.29)", stats)
+        ' Ten goals to two is a home win.
+        Assert.Equal("7|3 (42.86%)|2 (28.57%)|2 (28.57%)|27 (3.86)|17 (2.43)|10 (1.43)", stats)
     End Sub
 
     <Fact>
