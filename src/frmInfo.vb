@@ -358,7 +358,7 @@ Public Class frmInfo
             StreamWriter.Close()
         End If
 
-        If cup_name = "cup" Then
+        If cup_name <> "league" Then
             Dim under_match As Boolean = False
             obj_reader = New System.IO.StreamReader(path_to_data & "\" & file_to_edit)
             Dim line As String
@@ -398,6 +398,7 @@ Public Class frmInfo
     End Sub
 
     Private Sub MenuItem_add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_add.Click
+        mode = "new"
         ' panel add event enable
         MenuItem_events.Enabled = False
         MenuItem_close.Enabled = False
@@ -742,7 +743,8 @@ Public Class frmInfo
     Private Sub ListView_details_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView_details.SelectedIndexChanged
         ' The index kept here is also the event's position inside this match's block in the
         ' details file, because FillEvents adds one list item per event line in file order; edit
-        ' and remove rely on that to find the line to change.
+        ' and remove rely on that to find the line to change. With no item selected it is -1.
+        sel_index_details = -1
         For i = 0 To ListView_details.Items.Count - 1
             If ListView_details.Items(i).Selected = True Then
                 sel_index_details = i

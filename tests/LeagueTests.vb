@@ -177,6 +177,17 @@ Public Class LeagueTests
                                             edited = File.ReadAllLines(details)
                                             d.ListView_details.Items(1).Selected = True
                                             d.MenuItem_remove.PerformClick()
+                                            d.ListView_details.Items(0).Selected = True
+                                            d.ListView_details.Items(0).Selected = False
+                                            d.MenuItem_remove.PerformClick()
+                                            d.ListView_details.Items(0).Selected = True
+                                            d.MenuItem_edit.PerformClick()
+                                            d.Button_cancel.PerformClick()
+                                            d.MenuItem_add.PerformClick()
+                                            d.TextBox_minute.Text = "60"
+                                            d.TextBox_player.Text = "Late Player"
+                                            d.ComboBox_team.SelectedIndex = 0
+                                            d.Button_ok.PerformClick()
                                             d.MenuItem_close.PerformClick()
                                         End Sub)
                   Ui.Reply(DialogResult.OK)
@@ -188,9 +199,11 @@ Public Class LeagueTests
         Assert.Equal(20, refused.Length)
         Assert.Contains("2;50;New Player;yc", added.Take(7))
         Assert.Equal("1;12;Other Player;g", edited(2))
+        ' Remove with the selection cleared removes nothing; Add after a cancelled Edit adds.
         Dim final As String() = File.ReadAllLines(details)
-        Assert.Equal(20, final.Length)
+        Assert.Equal(21, final.Length)
         Assert.DoesNotContain("2;30;Away Player B;yc", final)
+        Assert.Equal({"1;12;Other Player;g", "1;60;Late Player;g"}, {final(2), final(6)})
     End Sub
 
     <Fact>
