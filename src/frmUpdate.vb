@@ -50,6 +50,7 @@ Partial Public Class frmUpdate
         Button_download.Visible = False
         CheckBox1.Visible = False
 
+        sel_ind = -1
         For i = 0 To ListView1.Items.Count - 1
             If ListView1.Items(i).Selected Then
                 sel_ind = i
@@ -89,6 +90,9 @@ Partial Public Class frmUpdate
             Dim savefile As New System.IO.FileStream(path_main & "\update.txt", IO.FileMode.Create)
             savefile.Write(inet.GetFile, 0, inet.GetFile.Length)
             savefile.Close()
+        Else
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Exit Sub
         End If
 
         '   ****************************************************************
@@ -196,6 +200,9 @@ Partial Public Class frmUpdate
                 savefile.Write(inet.GetFile, 0, inet.GetFile.Length)
                 savefile.Close()
             End If
+        Else
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Exit Sub
         End If
 
         'try to get details file
@@ -218,6 +225,9 @@ Partial Public Class frmUpdate
                         savefile.Write(inet.GetFile, 0, inet.GetFile.Length)
                         savefile.Close()
                     End If
+                Else
+                    System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                    Exit Sub
                 End If
             End If
         End If

@@ -64,18 +64,44 @@ Public Class UpdateTests
         Assert.Equal("1 Inter 1 1 0 0 1-0 3", top)
     End Sub
 
-    <Fact>
-    Sub WithoutTheHostItSaysThereIsNoConnection()
-        main.url_host = "http://127.0.0.1:9/"
+    ''' <summary>Get updated list, answering the given number of messages, then Close: the entries listed.</summary>
+    Private Function GetList(ByVal messages As Integer) As Integer
         Dim items As Integer = -1
         Ui.Answer(Of frmUpdate)(Sub(u)
                                     u.Button_get_list.PerformClick()
                                     items = u.ListView1.Items.Count
                                     u.MenuItem1.PerformClick()
                                 End Sub)
-        Ui.Reply(DialogResult.OK)
-        Ui.Reply(DialogResult.OK)
+        For i As Integer = 1 To messages
+            Ui.Reply(DialogResult.OK)
+        Next
         Ui.Run(AddressOf main.MenuItem_update.PerformClick)
+        Return items
+    End Function
+
+    <Fact>
+    Sub ListThatCannotBeReadIsNotShown()
+        ' A host that answers without a Content-Length: the list cannot be downloaded.
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        server.Start()
+        main.url_host = "http://127.0.0.1:" & CType(server.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        server.BeginAcceptTcpClient(Sub(r)
+                                        Using c As Net.Sockets.TcpClient = server.EndAcceptTcpClient(r), s As Net.Sockets.NetworkStream = c.GetStream()
+                                            s.Read(New Byte(4095) {}, 0, 4096)
+                                            Dim answer As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & vbCrLf & "name;season")
+                                            s.Write(answer, 0, answer.Length)
+                                        End Using
+                                    End Sub, Nothing)
+        Dim items As Integer = GetList(1)
+        server.Stop()
+        Assert.Equal({"Error."}, Ui.Messages)
+        Assert.Equal(0, items)
+    End Sub
+
+    <Fact>
+    Sub WithoutTheHostItSaysThereIsNoConnection()
+        main.url_host = "http://127.0.0.1:9/"
+        Dim items As Integer = GetList(2)
         Assert.Equal({"Error. No connection.", "Error. No connection."}, Ui.Messages)
         Assert.Equal(0, items)
     End Sub
