@@ -414,8 +414,8 @@ Partial Public Class frmCL
         If opener = "user" Then
             fCL_add.cup_type = cup_type
         End If
-        fCL_add.cup_name_to_write = TextBox_cup_name.Text
-        fCL_add.season = TextBox_season.Text
+        fCL_add.cup_name_to_write = ComboBox_name.Text
+        fCL_add.season = ComboBox_season.Text
         ' "edit" tells the dialog to change the selected season.
         fCL_add.state = "edit"
         Panel_user.Visible = False

@@ -397,6 +397,7 @@ Partial Public Class frmCL_add
                 i += 1
                 line = myReader.ReadLine()
             End While
+            myReader.Close()
         End If
 
         FillRounds()
@@ -454,6 +455,7 @@ Partial Public Class frmCL_add
 			Cursor.Current = Cursors.WaitCursor
 
 			ListView_match.Items.Clear()
+			sel_index_match = -1
 			Dim myReader As New System.IO.StreamReader(path_to_data & "\" & file_to_edit)
 			' The search key rebuilds the round header in file order
 			' name;roundtype;matchtype;phase. That is the reverse of the column order FillRounds
@@ -699,6 +701,7 @@ Partial Public Class frmCL_add
 	Private Sub ListView_match_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView_match.SelectedIndexChanged
 		If once = False Then
 		Else
+			sel_index_match = -1
 			For i = 0 To ListView_match.Items.Count - 1
 				If ListView_match.Items.Item(i).Selected = True Then
 					sel_index_match = i
@@ -848,7 +851,9 @@ Partial Public Class frmCL_add
             ' The match number is taken from the hidden column rather than recomputed, so the
             ' edited line keeps its number and its details marker.
             match_number = CInt(ListView_match.Items(sel_index_match).SubItems.Item(4).Text)
-            Dim find_str As String = "[" & ListView_round.Items(ComboBox_select_round.SelectedIndex).SubItems.Item(0).Text & ";" & ListView_round.Items(ComboBox_select_round.SelectedIndex).SubItems.Item(3).Text & ";" & ListView_round.Items(ComboBox_select_round.SelectedIndex).SubItems.Item(2).Text & ";" & ListView_round.Items(ComboBox_select_round.SelectedIndex).SubItems.Item(1).Text & "]"
+            ' The match is looked for in its own round, the one shown, whatever round the combo
+            ' holds.
+            Dim find_str As String = "[" & ListView_round.Items(sel_index_round).SubItems.Item(0).Text & ";" & ListView_round.Items(sel_index_round).SubItems.Item(3).Text & ";" & ListView_round.Items(sel_index_round).SubItems.Item(2).Text & ";" & ListView_round.Items(sel_index_round).SubItems.Item(1).Text & "]"
             Dim myReader As New System.IO.StreamReader(path_to_data & "\" & file_to_edit)
             Dim line As String
             Dim match_data() As String

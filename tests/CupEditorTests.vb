@@ -27,6 +27,12 @@ Public Class CupEditorTests
         If match >= 0 Then a.ListView_match.Items(match).Selected = True
     End Sub
 
+    ''' <summary>Whether the match menu offers Reset result when it opens.</summary>
+    Private Shared Function CanReset(ByVal a As frmCL_add) As Boolean
+        GetType(ContextMenu).GetMethod("OnPopup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(a.ContextMenu_match, {EventArgs.Empty})
+        Return a.MenuItem_reset_result.Enabled
+    End Function
+
     ''' <summary>Season > New... with a name and season, then OK.</summary>
     Private Shared Sub NewSeason(ByVal c As frmCL, ByVal name As String, ByVal season As String)
         c.MenuItem4.PerformClick()
@@ -100,6 +106,7 @@ Public Class CupEditorTests
                                                             Pick(a, 2, 0)
                                                             a.MenuItem_edit_match.PerformClick()
                                                             a.TextBox_away.Text = "Chelsea"
+                                                            a.ComboBox_select_round.SelectedIndex = 1
                                                             a.Button_ok_match.PerformClick()
                                                             Pick(a, 2, 0)
                                                             a.MenuItem_create_2nd.PerformClick()
@@ -173,11 +180,17 @@ Public Class CupEditorTests
 
     <Fact>
     Sub EditedSeasonResetsAResult()
-        Dim rounds As Integer
+        Dim rounds As Integer, offered As New List(Of Boolean)
         Ui.Answer(Of frmCL)(Sub(c)
                                 c.ComboBox_season.SelectedIndex = 0
                                 Ui.Answer(Of frmCL_add)(Sub(a)
                                                             rounds = a.ListView_round.Items.Count
+                                                            Pick(a, 1, 5)
+                                                            Pick(a, 3)
+                                                            offered.Add(CanReset(a))
+                                                            Pick(a, 0, 0)
+                                                            a.ListView_match.Items(0).Selected = False
+                                                            offered.Add(CanReset(a))
                                                             Pick(a, 0, 0)
                                                             a.MenuItem_reset_result.PerformClick()
                                                             a.MenuItem_close.PerformClick()
@@ -187,6 +200,8 @@ Public Class CupEditorTests
                             End Sub)
         Ui.Run(AddressOf main.MenuItem_cl_champ.PerformClick)
         Assert.Equal(4, rounds)
+        ' No match is chosen after another round is picked, or after the choice is cleared.
+        Assert.Equal({False, False}, offered)
         Assert.Equal("1;2005-08-09;Everton;Villarreal;...;...", File.ReadAllLines(cups & "cl/cl_2005-2006.txt")(2))
     End Sub
 End Class
