@@ -620,6 +620,8 @@ Public Class frmLeague_add
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+        ' Clearing the list leaves no match selected, and nothing is opened for it.
+        If ListBox1.SelectedIndex < 0 Then Exit Sub
         ' Same mapping as the matchday list: the list position is added to the first row of the
         ' chosen matchday.
         Dim loc_page As Integer = (ComboBox_matchday.SelectedIndex + 1 - 1) * count_teams / 2 + 1 + ListBox1.SelectedIndex
