@@ -139,9 +139,9 @@ Partial Public Class frm_options
             Exit Sub
         End If
         Dim i As Integer
+        sel_index_team = -1
         For i = 0 To ListView1.Items.Count - 1
-            ' With several rows selected, the last one wins. With none selected, the previous
-            ' index is kept.
+            ' With several rows selected, the last one wins. With none selected, the index is -1.
             If ListView1.Items(i).Selected = True Then
                 sel_index_team = i
             End If
@@ -249,6 +249,7 @@ Partial Public Class frm_options
             Exit Sub
         End If
         Dim i As Integer
+        sel_index_option = -1
         For i = 0 To ListView2.Items.Count - 1
             If ListView2.Items(i).Selected = True Then
                 sel_index_option = i

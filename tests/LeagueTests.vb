@@ -11,6 +11,12 @@ Public Class LeagueTests
                                 End Sub)
     End Sub
 
+    ''' <summary>Whether a context menu offers its Change... item when it opens.</summary>
+    Private Shared Function CanChange(ByVal menu As ContextMenu, ByVal change As MenuItem) As Boolean
+        GetType(ContextMenu).GetMethod("OnPopup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menu, {EventArgs.Empty})
+        Return change.Enabled
+    End Function
+
     Private Function Lines(ByVal file As String) As String()
         Return IO.File.ReadAllLines(leagues & file)
     End Function
@@ -118,15 +124,21 @@ Public Class LeagueTests
 
     <Fact>
     Sub OptionsChangeStartPointsAndPointsPerResult()
-        Dim teams As String(), header As String = "", top As String = "", stale As String = Nothing
+        Dim teams As String(), header As String = "", top As String = "", stale As String = Nothing, offered As New List(Of Boolean)
         File.AppendAllText(leagues & "italy_2005-2006.txt", vbCrLf & vbCrLf & "Note")
         Italy(Sub(l)
                   Ui.Answer(Of frm_options)(Sub(o)
+                                                o.ListView1.Items(0).Selected = True
+                                                o.ListView1.Items(0).Selected = False
+                                                offered.Add(CanChange(o.ContextMenu1, o.MenuItem_change))
                                                 o.ListView1.Items(1).Selected = True
                                                 o.MenuItem_change.PerformClick()
                                                 teams = Lines("italy_2005-2006.txt")
                                                 o.MenuItem_change.PerformClick()
                                                 o.TabControl1.SelectedIndex = 1
+                                                o.ListView2.Items(1).Selected = True
+                                                o.ListView2.Items(1).Selected = False
+                                                offered.Add(CanChange(o.ContextMenu2, o.MenuItem_change1))
                                                 o.ListView2.Items(0).Selected = True
                                                 o.MenuItem_change1.PerformClick()
                                                 header = Lines("italy_2005-2006.txt")(0)
@@ -147,6 +159,8 @@ Public Class LeagueTests
         Assert.Equal("Juventus;-3", Lines("italy_2005-2006.txt")(3))
         Assert.Equal("Italy;Serie A;2005-2006;w=2;d=1;l=0", header)
         Assert.Equal({"", "Note"}, Lines("italy_2005-2006.txt").Skip(19))
+        ' A cleared choice offers no Change....
+        Assert.Equal({False, False}, offered)
         ' The lists are reloaded: no season is chosen, and the table of the old points is gone.
         Assert.Equal("0", stale)
         Assert.Equal("1 Inter 4 3 0 1 7-5 6|4 Juventus 3 0 2 1 2-3 -1", top)
