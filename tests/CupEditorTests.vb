@@ -27,12 +27,6 @@ Public Class CupEditorTests
         If match >= 0 Then a.ListView_match.Items(match).Selected = True
     End Sub
 
-    ''' <summary>Whether the match menu offers Reset result when it opens.</summary>
-    Private Shared Function CanReset(ByVal a As frmCL_add) As Boolean
-        GetType(ContextMenu).GetMethod("OnPopup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(a.ContextMenu_match, {EventArgs.Empty})
-        Return a.MenuItem_reset_result.Enabled
-    End Function
-
     ''' <summary>Season > New... with a name and season, then OK.</summary>
     Private Shared Sub NewSeason(ByVal c As frmCL, ByVal name As String, ByVal season As String)
         c.MenuItem4.PerformClick()
@@ -187,10 +181,10 @@ Public Class CupEditorTests
                                                             rounds = a.ListView_round.Items.Count
                                                             Pick(a, 1, 5)
                                                             Pick(a, 3)
-                                                            offered.Add(CanReset(a))
+                                                            offered.Add(Ui.Offered(a.ContextMenu_match, a.MenuItem_reset_result))
                                                             Pick(a, 0, 0)
                                                             a.ListView_match.Items(0).Selected = False
-                                                            offered.Add(CanReset(a))
+                                                            offered.Add(Ui.Offered(a.ContextMenu_match, a.MenuItem_reset_result))
                                                             Pick(a, 0, 0)
                                                             a.MenuItem_reset_result.PerformClick()
                                                             a.MenuItem_close.PerformClick()

@@ -148,8 +148,7 @@ Public Class CupTests
                                           c.MenuItem6.PerformClick()
                                           seasons = c.ComboBox_season.Items.Count
                                           season = c.ComboBox_season.Text
-                                          GetType(MenuItem).GetMethod("OnPopup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c.MenuItem3, {EventArgs.Empty})
-                                          edit = c.MenuItem5.Enabled
+                                          edit = Ui.Offered(c.MenuItem3, c.MenuItem5)
                                       End Sub)
         Assert.Equal({"Do you really want to delete this season?", "The season has been deleted."}, Ui.Messages)
         Assert.Empty(Directory.GetFiles(cups & "users", "*.txt"))

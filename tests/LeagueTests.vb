@@ -11,12 +11,6 @@ Public Class LeagueTests
                                 End Sub)
     End Sub
 
-    ''' <summary>Whether a context menu offers its Change... item when it opens.</summary>
-    Private Shared Function CanChange(ByVal menu As ContextMenu, ByVal change As MenuItem) As Boolean
-        GetType(ContextMenu).GetMethod("OnPopup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menu, {EventArgs.Empty})
-        Return change.Enabled
-    End Function
-
     Private Function Lines(ByVal file As String) As String()
         Return IO.File.ReadAllLines(leagues & file)
     End Function
@@ -130,7 +124,7 @@ Public Class LeagueTests
                   Ui.Answer(Of frm_options)(Sub(o)
                                                 o.ListView1.Items(0).Selected = True
                                                 o.ListView1.Items(0).Selected = False
-                                                offered.Add(CanChange(o.ContextMenu1, o.MenuItem_change))
+                                                offered.Add(Ui.Offered(o.ContextMenu1, o.MenuItem_change))
                                                 o.ListView1.Items(1).Selected = True
                                                 o.MenuItem_change.PerformClick()
                                                 teams = Lines("italy_2005-2006.txt")
@@ -138,7 +132,7 @@ Public Class LeagueTests
                                                 o.TabControl1.SelectedIndex = 1
                                                 o.ListView2.Items(1).Selected = True
                                                 o.ListView2.Items(1).Selected = False
-                                                offered.Add(CanChange(o.ContextMenu2, o.MenuItem_change1))
+                                                offered.Add(Ui.Offered(o.ContextMenu2, o.MenuItem_change1))
                                                 o.ListView2.Items(0).Selected = True
                                                 o.MenuItem_change1.PerformClick()
                                                 header = Lines("italy_2005-2006.txt")(0)

@@ -77,6 +77,12 @@ Module Ui
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Whether a menu offers an item when it opens, after its Popup handler has run.</summary>
+    Function Offered(ByVal menu As Menu, ByVal item As MenuItem) As Boolean
+        menu.GetType().GetMethod("OnPopup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menu, {EventArgs.Empty})
+        Return item.Enabled
+    End Function
+
     ''' <summary>The first control of type T inside c.</summary>
     Function Find(Of T As Control)(ByVal c As Control) As T
         For Each x As Control In c.Controls
