@@ -5,9 +5,6 @@ Imports System.IO
 Partial Public Class frmCL
     Inherits System.Windows.Forms.Form
 
-#Region "frmCL Declarations"
-#End Region
-
     Private Sub ComboBox_season_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_season.SelectedIndexChanged
 
         If once = False Then Exit Sub
