@@ -284,7 +284,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The update dialog gets the folder and the host read from settings.ini at start.
     ''' </summary>
-    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_update.Click
+    Private Sub MenuItem_update_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_update.Click
         Cursor.Current = Cursors.WaitCursor
         Dim vldate As New frmUpdate
         vldate.MenuItem1.Text = dsLang.Tables(1).Rows(0).Item(82)
@@ -303,7 +303,7 @@ Partial Public Class Form1
         vldate.Dispose()
     End Sub
 
-    Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_about.Click
+    Private Sub MenuItem_about_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_about.Click
         Dim abt As New frmAbout
         abt.MenuItem1.Text = dsLang.Tables(1).Rows(0).Item(82)
         abt.Label7.Text = MenuItem_about.Text

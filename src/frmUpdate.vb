@@ -24,7 +24,7 @@ Partial Public Class frmUpdate
     Private update_info(0, 7) As String
     Private seasonToDownload As String
     
-    Private Sub Form4_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmUpdate_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         '  REGULAR LOAD

@@ -105,7 +105,7 @@ Partial Public Class frm_options
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_options_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ListView1.Font = New Font("Verdana", 8.25, FontStyle.Regular)
         ListView2.Font = New Font("Verdana", 8.25, FontStyle.Regular)
         PictureBox_ico.Image = New System.Drawing.Bitmap(path_main & "/images/red_flag.gif")
