@@ -299,21 +299,21 @@ Partial Public Class frmCL
     End Sub
 
     Private Sub Button_ok_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_ok.Click
-        If TextBox_cup_name.Text = "" Then MsgBox(not_complete_message, 64) : Exit Sub
-        If TextBox_season.Text = "" Then MsgBox(not_complete_message, 64) : Exit Sub
-        If ComboBox_cup_type_name.Text = "" Then MsgBox(not_complete_message, 64) : Exit Sub
+        If TextBox_cup_name.Text = "" Then MsgBox(not_complete_message, MsgBoxStyle.Information) : Exit Sub
+        If TextBox_season.Text = "" Then MsgBox(not_complete_message, MsgBoxStyle.Information) : Exit Sub
+        If ComboBox_cup_type_name.Text = "" Then MsgBox(not_complete_message, MsgBoxStyle.Information) : Exit Sub
 
         If opener = "system" Then
             ' Built-in cups keep each season in its own file, cup_name_season.txt. If that file
             ' already exists, the season already exists.
-            If System.IO.File.Exists(path_to_data & "\" & cup_name & "_" & TextBox_season.Text & ".txt") Then MsgBox(season_exist_message, 64) : Exit Sub
+            If System.IO.File.Exists(path_to_data & "\" & cup_name & "_" & TextBox_season.Text & ".txt") Then MsgBox(season_exist_message, MsgBoxStyle.Information) : Exit Sub
         End If
         If opener = "user" Then
             ' Rows 0 to files_count - 1 of cups_info hold the cup name in column 0 and the season
             ' in column 1. A match on both means a duplicate.
             For i = 1 To files_count
                 If cups_info(i - 1, 0) = TextBox_cup_name.Text And cups_info(i - 1, 1) = TextBox_season.Text Then
-                    MsgBox(season_exist_message, 64)
+                    MsgBox(season_exist_message, MsgBoxStyle.Information)
                     ' The wait cursor is set only further down, but the cursor is reset here
                     ' anyway before leaving.
                     Cursor.Current = Cursors.Default
@@ -429,9 +429,8 @@ Partial Public Class frmCL
 
     Private Sub MenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         Dim msg As MsgBoxResult
-        ' 4 is MsgBoxStyle.YesNo and 6 is MsgBoxResult.Yes.
-        msg = MsgBox(delete_message, 4)
-        If msg = 6 Then
+        msg = MsgBox(delete_message, MsgBoxStyle.YesNo)
+        If msg = MsgBoxResult.Yes Then
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
             IO.File.Delete(path_to_data & "\" & file_to_edit)
             Try
@@ -441,8 +440,7 @@ Partial Public Class frmCL
             ComboBox_name.Items.Clear()
             ComboBox_name_SelectedIndexChanged(sender, e)
             System.Windows.Forms.Cursor.Current = Cursors.Default
-            ' 64 is MsgBoxStyle.Information.
-            MsgBox(delete_ok_message, 64)
+            MsgBox(delete_ok_message, MsgBoxStyle.Information)
         End If
     End Sub
 

@@ -984,7 +984,7 @@ Partial Public Class frmCL_add
 	''' last loaded.
 	''' </summary>
 	Private Sub MenuItem_remove_round_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_remove_round.Click
-		Dim result As System.Windows.Forms.DialogResult
+		Dim result As MsgBoxResult
 		result = MsgBox(dsLang.Tables(1).Rows(0)(90), MsgBoxStyle.YesNo) 'Do you want remove the Item?
 		If result = MsgBoxResult.Yes Then
 			Dim find_str As String = "[" & ListView_round.Items(sel_index_round).SubItems.Item(0).Text & ";" & ListView_round.Items(sel_index_round).SubItems.Item(3).Text & ";" & ListView_round.Items(sel_index_round).SubItems.Item(2).Text & ";" & ListView_round.Items(sel_index_round).SubItems.Item(1).Text & "]"

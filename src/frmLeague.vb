@@ -892,9 +892,8 @@ Public Class frmLeague
     End Sub
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         Dim msg As MsgBoxResult
-        ' 4 is MsgBoxStyle.YesNo and 6 is MsgBoxResult.Yes.
-        msg = MsgBox(delete_message, 4)
-        If msg = 6 Then
+        msg = MsgBox(delete_message, MsgBoxStyle.YesNo)
+        If msg = MsgBoxResult.Yes Then
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
             File.Delete(path_to_data & "\" & file_to_load)
             ' Any error deleting the copy in "details" is ignored, so the season list is still
@@ -911,8 +910,7 @@ Public Class frmLeague
             Me.MenuItem4.Enabled = False
             Me.MenuItem3.Enabled = False
             System.Windows.Forms.Cursor.Current = Cursors.Default
-            ' 64 is MsgBoxStyle.Information.
-            MsgBox(delete_ok_message, 64)
+            MsgBox(delete_ok_message, MsgBoxStyle.Information)
         End If
     End Sub
     ''' <summary>
