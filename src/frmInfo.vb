@@ -243,7 +243,6 @@ Public Class frmInfo
 
     Private Sub FillEvents(ByVal sender As Object, ByVal e As System.EventArgs)
         ListView_details.Items.Clear()
-        Dim dsEvents As New System.Data.DataSet
 
         Dim under_match As Boolean = False
 

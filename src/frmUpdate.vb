@@ -84,9 +84,6 @@ Partial Public Class frmUpdate
         End If
 
         If inet.Download Then
-            Dim savefile_path As String = (path_main)
-            If Strings.Right(savefile_path, 1) <> "\" Then savefile_path = savefile_path & "\"
-            savefile_path = savefile_path & inet.FileName
             Dim savefile As New System.IO.FileStream(path_main & "\update.txt", IO.FileMode.Create)
             savefile.Write(inet.GetFile, 0, inet.GetFile.Length)
             savefile.Close()
@@ -191,9 +188,6 @@ Partial Public Class frmUpdate
         End If
 
         If inet.Download Then
-            Dim savefile_path As String = (path_main)
-            If Strings.Right(savefile_path, 1) <> "\" Then savefile_path = savefile_path & "\"
-            savefile_path = savefile_path & inet.FileName
             Dim target As String = MainFolderPath(update_info(sel_ind, 6) & update_info(sel_ind, 4))
             If target IsNot Nothing Then
                 Dim savefile As New System.IO.FileStream(target, IO.FileMode.Create)
@@ -216,9 +210,6 @@ Partial Public Class frmUpdate
                 End If
 
                 If inet.Download Then
-                    Dim savefile_path As String = (path_main)
-                    If Strings.Right(savefile_path, 1) <> "\" Then savefile_path = savefile_path & "\"
-                    savefile_path = savefile_path & inet.FileName
                     Dim target As String = MainFolderPath(update_info(sel_ind, 6) & "details\" & update_info(sel_ind, 4))
                     If target IsNot Nothing Then
                         Dim savefile As New System.IO.FileStream(target, IO.FileMode.Create)
@@ -256,7 +247,7 @@ Class Internet
     Public Sub New(ByVal URL As String) 'Acquires info about the URL
         Dim str As String
         Dim strArray() As String
-        strArray = URL.Split(New Char() {CChar("/")})
+        strArray = URL.Split(New Char() {"/"c})
         name = strArray(strArray.GetUpperBound(0))
         ReDim Preserve strArray(strArray.GetUpperBound(0) - 1)
         str = Join(strArray, "/")
