@@ -95,9 +95,9 @@ Partial Public Class frmCL
             Dim home_wins As Integer = 0
             Dim home_draws As Integer = 0
             Dim home_losts As Integer = 0
-            Dim home_goals_in As Integer = 0
-            Dim home_goals_out As Integer = 0
-            Dim home_goals_diff As Integer = 0
+            Dim goals_total As Integer = 0
+            Dim goals_home As Integer = 0
+            Dim goals_away As Integer = 0
             copy = False
             Dim objReader As New System.IO.StreamReader(path_to_data & "\" & file_to_edit)
             strLine = objReader.ReadLine()
@@ -127,9 +127,9 @@ Partial Public Class frmCL
                             ' Goals are added up by position, not by team. Label32 gets all goals,
                             ' Label33 home goals and Label34 away goals. For example, 2-1, 0-0 and
                             ' 1-3 give 7, 3 and 4, and Label32 shows "7 (2.33)".
-                            home_goals_in = home_goals_in + CDbl(part_split(4)) + CDbl(part_split(5))
-                            home_goals_out = home_goals_out + CDbl(part_split(4))
-                            home_goals_diff = home_goals_diff + CDbl(part_split(5))
+                            goals_total = goals_total + CDbl(part_split(4)) + CDbl(part_split(5))
+                            goals_home = goals_home + CDbl(part_split(4))
+                            goals_away = goals_away + CDbl(part_split(5))
                         End If
                     End If
                 End If
@@ -154,9 +154,9 @@ Partial Public Class frmCL
                 Label29.Text = home_wins & " (" & Math.Round((home_wins * 100 / home_matches), 2) & "%)"
                 Label30.Text = home_draws & " (" & Math.Round((home_draws * 100 / home_matches), 2) & "%)"
                 Label31.Text = home_losts & " (" & Math.Round((home_losts * 100 / home_matches), 2) & "%)"
-                Label32.Text = home_goals_in & " (" & Math.Round((home_goals_in / home_matches), 2) & ")"
-                Label33.Text = home_goals_out & " (" & Math.Round((home_goals_out / home_matches), 2) & ")"
-                Label34.Text = home_goals_diff & " (" & Math.Round((home_goals_diff / home_matches), 2) & ")"
+                Label32.Text = goals_total & " (" & Math.Round((goals_total / home_matches), 2) & ")"
+                Label33.Text = goals_home & " (" & Math.Round((goals_home / home_matches), 2) & ")"
+                Label34.Text = goals_away & " (" & Math.Round((goals_away / home_matches), 2) & ")"
             End If
             Cursor.Current = Cursors.Default
         End If

@@ -482,13 +482,13 @@ Public Class frmLeague
         Next i
     End Sub
     Public Sub League_Stat()
-        Dim i, win_home_team, draws, win_away_team, goals, goals_total, goals_home, goals_away As Integer
-        goals = 0 : win_home_team = 0 : draws = 0 : win_away_team = 0 : goals_total = 0 : goals_home = 0 : goals_away = 0
+        Dim i, win_home_team, draws, win_away_team, played, goals_total, goals_home, goals_away As Integer
+        played = 0 : win_home_team = 0 : draws = 0 : win_away_team = 0 : goals_total = 0 : goals_home = 0 : goals_away = 0
         For i = 1 To count_matches
             If dsGr.Tables(0).Rows(i - 1).Item(2) <> "..." Then
-                ' The counter named goals goes up once per played match, so the averages below are
+                ' played goes up once per played match, so the averages below are
                 ' per match. For example, 1000 goals in 380 matches shows 2.63.
-                goals = goals + 1
+                played = played + 1
                 goals_total = goals_total + dsGr.Tables(0).Rows(i - 1).Item(2) + dsGr.Tables(0).Rows(i - 1).Item(3)
                 goals_home = goals_home + dsGr.Tables(0).Rows(i - 1).Item(2)
                 goals_away = goals_away + dsGr.Tables(0).Rows(i - 1).Item(3)
@@ -498,8 +498,8 @@ Public Class frmLeague
             End If
         Next i
         ' With no played match, zeros are shown and nothing is divided by the match count.
-        If goals = 0 Then
-            Me.Label28.Text = goals.ToString
+        If played = 0 Then
+            Me.Label28.Text = played.ToString
             Me.Label29.Text = 0
             Me.Label30.Text = 0
             Me.Label31.Text = 0
@@ -507,14 +507,14 @@ Public Class frmLeague
             Me.Label33.Text = 0
             Me.Label34.Text = 0
         Else
-            Me.Label28.Text = goals.ToString
+            Me.Label28.Text = played.ToString
             ' For example, 120 home wins out of 380 played shows "120 (31.58%)".
-            Me.Label29.Text = win_home_team.ToString & " (" & Math.Round(((win_home_team * 100) / goals), 2).ToString & "%)"
-            Me.Label30.Text = draws.ToString & " (" & Math.Round(((draws * 100) / goals), 2).ToString & "%)"
-            Me.Label31.Text = win_away_team.ToString & " (" & Math.Round(((win_away_team * 100) / goals), 2).ToString & "%)"
-            Me.Label32.Text = goals_total.ToString & " (" & Math.Round((goals_total / goals), 2).ToString & ")"
-            Me.Label33.Text = goals_home.ToString & " (" & Math.Round((goals_home / goals), 2).ToString & ")"
-            Me.Label34.Text = goals_away.ToString & " (" & Math.Round((goals_away / goals), 2).ToString & ")"
+            Me.Label29.Text = win_home_team.ToString & " (" & Math.Round(((win_home_team * 100) / played), 2).ToString & "%)"
+            Me.Label30.Text = draws.ToString & " (" & Math.Round(((draws * 100) / played), 2).ToString & "%)"
+            Me.Label31.Text = win_away_team.ToString & " (" & Math.Round(((win_away_team * 100) / played), 2).ToString & "%)"
+            Me.Label32.Text = goals_total.ToString & " (" & Math.Round((goals_total / played), 2).ToString & ")"
+            Me.Label33.Text = goals_home.ToString & " (" & Math.Round((goals_home / played), 2).ToString & ")"
+            Me.Label34.Text = goals_away.ToString & " (" & Math.Round((goals_away / played), 2).ToString & ")"
         End If
     End Sub
     Private Sub frmLeague_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -663,8 +663,8 @@ Public Class frmLeague
         Me.ListView2.Items.Clear()
         Call Hide_Match()
         Dim i, start, res_d As Integer
-        Dim datee, res_date As String
-        start = 0 : res_date = "" : res_d = 0
+        Dim first_date, last_date As String
+        start = 0 : last_date = "" : res_d = 0
         For i = 1 To count_matches
             ' The tour column holds text; Option Strict Off lets it compare with the integer
             ' matchday.
@@ -691,11 +691,11 @@ Public Class frmLeague
                 start = start + 1
                 ' Label3 shows the first match date. If a later match in the matchday has a
                 ' different date, " - " and the last such date are appended.
-                If start = 1 Then Me.Label3.Text = Me.Label3.Text & dsGr.Tables(0).Rows(i - 1).Item(4) : datee = dsGr.Tables(0).Rows(i - 1).Item(4)
-                If start > 1 Then If dsGr.Tables(0).Rows(i - 1).Item(4) <> datee Then res_date = dsGr.Tables(0).Rows(i - 1).Item(4)  ' date + result
+                If start = 1 Then Me.Label3.Text = Me.Label3.Text & dsGr.Tables(0).Rows(i - 1).Item(4) : first_date = dsGr.Tables(0).Rows(i - 1).Item(4)
+                If start > 1 Then If dsGr.Tables(0).Rows(i - 1).Item(4) <> first_date Then last_date = dsGr.Tables(0).Rows(i - 1).Item(4)  ' date + result
             End If
         Next i
-        If res_date <> "" Then Me.Label3.Text = Me.Label3.Text & " - " & res_date 'date
+        If last_date <> "" Then Me.Label3.Text = Me.Label3.Text & " - " & last_date 'date
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
 
