@@ -192,7 +192,7 @@ Partial Public Class frmCL
         Dim this_round As String
         Dim objReader As StreamReader
         Dim temp_array() As String
-        Dim teamAway As String
+        Dim play_date As String
         Dim newrow As DataRow
         Dim i As Integer
 
@@ -237,8 +237,8 @@ Partial Public Class frmCL
                 ' Knockout match line fields are 0, 1, 2, 3 and then the two scores in 4 and 5. A
                 ' field 3 of "..." means the match is unplayed, so both scores show as "...-...".
                 temp_array = Split(temp_line, ";", , CompareMethod.Binary)
-                teamAway = temp_array(1)
-                currentItem = New ListViewItem(teamAway)
+                play_date = temp_array(1)
+                currentItem = New ListViewItem(play_date)
                 ListView_playoff.Items.Add(currentItem)
 
                 currentSubItem = New ListViewItem.ListViewSubItem

@@ -46,9 +46,9 @@ Partial Public Class frm_options
         Dim sub_item As ListViewItem.ListViewSubItem
         Dim strm As New StreamReader(path_to_data & "\" & file_to_edit)
         Dim inputString As String = strm.ReadLine()
-        Dim chars() As String = Split(inputString, ";")
-        Label_country.Text = chars(0) & " " & chars(2)
-        Label_champ_name.Text = chars(1)
+        Dim header() As String = Split(inputString, ";")
+        Label_country.Text = header(0) & " " & header(2)
+        Label_champ_name.Text = header(1)
         Do While Not inputString = "[Teams, start points]"
             inputString = strm.ReadLine()
         Loop
@@ -74,32 +74,32 @@ Partial Public Class frm_options
     Private Sub FillLeaguePoints()
         Cursor.Current = Cursors.WaitCursor
         ListView2.Items.Clear()
-        Dim team1 As ListViewItem
+        Dim points_item As ListViewItem
         Dim sub_item1 As ListViewItem.ListViewSubItem
         Dim strm As New StreamReader(path_to_data & "\" & file_to_edit)
         Dim inputString As String = strm.ReadLine()
-        Dim chars() As String = Split(inputString, ";")
-        Label_country1.Text = chars(0) & " " & chars(2)
-        Label_champ_name1.Text = chars(1)
+        Dim header() As String = Split(inputString, ";")
+        Label_country1.Text = header(0) & " " & header(2)
+        Label_champ_name1.Text = header(1)
         ' The header is read as "key=value" and only the value is shown, e.g. "w=3" gives "3".
-        Dim values1() As String = Split(chars(3), "=")
-        team1 = New ListViewItem(dsLang.Tables(1).Rows(0).Item(39).ToString)
-        ListView2.Items.Add(team1)
+        Dim values1() As String = Split(header(3), "=")
+        points_item = New ListViewItem(dsLang.Tables(1).Rows(0).Item(39).ToString)
+        ListView2.Items.Add(points_item)
         sub_item1 = New ListViewItem.ListViewSubItem
         sub_item1.Text = values1(1)
-        team1.SubItems.Add(sub_item1)
-        values1 = Split(chars(4), "=")
-        team1 = New ListViewItem(dsLang.Tables(1).Rows(0).Item(40).ToString)
-        ListView2.Items.Add(team1)
+        points_item.SubItems.Add(sub_item1)
+        values1 = Split(header(4), "=")
+        points_item = New ListViewItem(dsLang.Tables(1).Rows(0).Item(40).ToString)
+        ListView2.Items.Add(points_item)
         sub_item1 = New ListViewItem.ListViewSubItem
         sub_item1.Text = values1(1)
-        team1.SubItems.Add(sub_item1)
-        values1 = Split(chars(5), "=")
-        team1 = New ListViewItem(dsLang.Tables(1).Rows(0).Item(41).ToString)
-        ListView2.Items.Add(team1)
+        points_item.SubItems.Add(sub_item1)
+        values1 = Split(header(5), "=")
+        points_item = New ListViewItem(dsLang.Tables(1).Rows(0).Item(41).ToString)
+        ListView2.Items.Add(points_item)
         sub_item1 = New ListViewItem.ListViewSubItem
         sub_item1.Text = values1(1)
-        team1.SubItems.Add(sub_item1)
+        points_item.SubItems.Add(sub_item1)
 
         strm.Close()
         Cursor.Current = Cursors.Default
@@ -272,19 +272,19 @@ Partial Public Class frm_options
         Dim strm As New StreamReader(path_to_data & "\" & file_to_edit)
         l = 0
         Dim inputString As String = strm.ReadLine()
-        Dim chars() As String = Split(inputString, ";")
+        Dim header() As String = Split(inputString, ";")
         l = l + 1
         ReDim Preserve values(l)
         ' The header is country;name;field;w=..;d=..;l=..; only the field for the chosen row is
         ' rebuilt. Rows 0, 1 and 2 follow the order FillLeaguePoints adds them.
         If sel_index_option = 0 Then
-            values(l) = chars(0) & ";" & chars(1) & ";" & chars(2) & ";w=" & new_points & ";" & chars(4) & ";" & chars(5)
+            values(l) = header(0) & ";" & header(1) & ";" & header(2) & ";w=" & new_points & ";" & header(4) & ";" & header(5)
         End If
         If sel_index_option = 1 Then
-            values(l) = chars(0) & ";" & chars(1) & ";" & chars(2) & ";" & chars(3) & ";d=" & new_points & ";" & chars(5)
+            values(l) = header(0) & ";" & header(1) & ";" & header(2) & ";" & header(3) & ";d=" & new_points & ";" & header(5)
         End If
         If sel_index_option = 2 Then
-            values(l) = chars(0) & ";" & chars(1) & ";" & chars(2) & ";" & chars(3) & ";" & chars(4) & ";l=" & new_points
+            values(l) = header(0) & ";" & header(1) & ";" & header(2) & ";" & header(3) & ";" & header(4) & ";l=" & new_points
         End If
         inputString = strm.ReadLine()
         Do While Not inputString Is Nothing
