@@ -286,21 +286,21 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub MenuItem_update_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_update.Click
         Cursor.Current = Cursors.WaitCursor
-        Dim vldate As New frmUpdate
-        vldate.MenuItem1.Text = dsLang.Tables(1).Rows(0).Item(82)
-        vldate.Label1.Text = dsLang.Tables(1).Rows(0).Item(3)
-        vldate.ColumnHeader1.Text = dsLang.Tables(1).Rows(0).Item(84)
-        vldate.ColumnHeader2.Text = dsLang.Tables(1).Rows(0).Item(55)
-        vldate.ColumnHeader3.Text = dsLang.Tables(1).Rows(0).Item(4)
-        vldate.CheckBox1.Text = dsLang.Tables(1).Rows(0).Item(128)
-        vldate.no_connection_message = dsLang.Tables(1).Rows(0).Item(127)
-        vldate.download_complete_message = dsLang.Tables(1).Rows(0).Item(130)
-        vldate.Button_get_list.Text = dsLang.Tables(1).Rows(0).Item(126)
-        vldate.Button_download.Text = dsLang.Tables(1).Rows(0).Item(129)
-        vldate.path_main = path_main
-        vldate.host = url_host
-        vldate.ShowDialog()
-        vldate.Dispose()
+        Dim upd As New frmUpdate
+        upd.MenuItem1.Text = dsLang.Tables(1).Rows(0).Item(82)
+        upd.Label1.Text = dsLang.Tables(1).Rows(0).Item(3)
+        upd.ColumnHeader1.Text = dsLang.Tables(1).Rows(0).Item(84)
+        upd.ColumnHeader2.Text = dsLang.Tables(1).Rows(0).Item(55)
+        upd.ColumnHeader3.Text = dsLang.Tables(1).Rows(0).Item(4)
+        upd.CheckBox1.Text = dsLang.Tables(1).Rows(0).Item(128)
+        upd.no_connection_message = dsLang.Tables(1).Rows(0).Item(127)
+        upd.download_complete_message = dsLang.Tables(1).Rows(0).Item(130)
+        upd.Button_get_list.Text = dsLang.Tables(1).Rows(0).Item(126)
+        upd.Button_download.Text = dsLang.Tables(1).Rows(0).Item(129)
+        upd.path_main = path_main
+        upd.host = url_host
+        upd.ShowDialog()
+        upd.Dispose()
     End Sub
 
     Private Sub MenuItem_about_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_about.Click

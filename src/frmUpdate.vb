@@ -95,68 +95,68 @@ Partial Public Class frmUpdate
         '   ****************************************************************
         '                          update.txt loaded in "path_main"
         '   ****************************************************************
-        Dim aaa As New IO.StreamReader(path_main & "\update.txt")
-        Dim a As String
+        Dim list_reader As New IO.StreamReader(path_main & "\update.txt")
+        Dim line As String
 
         Dim i As Integer
 
 
-        a = aaa.ReadLine
-        a = aaa.ReadLine
+        line = list_reader.ReadLine
+        line = list_reader.ReadLine
 
         '   conto il numero di file disponibili
         i = 1
-        Do While a <> Nothing
-            a = aaa.ReadLine
+        Do While line <> Nothing
+            line = list_reader.ReadLine
             i = i + 1
         Loop
 
-        aaa.Close()
+        list_reader.Close()
 
         update_counts = i
 
         ReDim update_info(i, 7)
 
 
-        aaa = New IO.StreamReader(path_main & "\update.txt")
+        list_reader = New IO.StreamReader(path_main & "\update.txt")
 
-        Dim ll As Integer
-        ll = 0
-        a = aaa.ReadLine
-        a = aaa.ReadLine
+        Dim row As Integer
+        row = 0
+        line = list_reader.ReadLine
+        line = list_reader.ReadLine
         Dim splt() As String
 
-        Dim commonItem As ListViewItem
-        Dim subItemListBox As ListViewItem.ListViewSubItem
+        Dim listItem As ListViewItem
+        Dim subItem As ListViewItem.ListViewSubItem
 
 
-        Do While a <> Nothing
-            splt = Split(a, ";")
-            update_info(ll, 0) = splt(0)
-            update_info(ll, 1) = splt(1)
-            update_info(ll, 2) = splt(2)
-            update_info(ll, 3) = splt(3)
-            update_info(ll, 4) = splt(4)
-            update_info(ll, 5) = splt(5)
-            update_info(ll, 6) = splt(6)
-            update_info(ll, 7) = splt(7) 'language
+        Do While line <> Nothing
+            splt = Split(line, ";")
+            update_info(row, 0) = splt(0)
+            update_info(row, 1) = splt(1)
+            update_info(row, 2) = splt(2)
+            update_info(row, 3) = splt(3)
+            update_info(row, 4) = splt(4)
+            update_info(row, 5) = splt(5)
+            update_info(row, 6) = splt(6)
+            update_info(row, 7) = splt(7) 'language
 
-            commonItem = New ListViewItem(update_info(ll, 0))
+            listItem = New ListViewItem(update_info(row, 0))
 
-            ListView1.Items.Add(commonItem)
+            ListView1.Items.Add(listItem)
 
-            subItemListBox = New ListViewItem.ListViewSubItem
-            subItemListBox.Text = update_info(ll, 1)
-            commonItem.SubItems.Add(subItemListBox)
+            subItem = New ListViewItem.ListViewSubItem
+            subItem.Text = update_info(row, 1)
+            listItem.SubItems.Add(subItem)
 
-            subItemListBox = New ListViewItem.ListViewSubItem
-            subItemListBox.Text = update_info(ll, 7)
-            commonItem.SubItems.Add(subItemListBox)
+            subItem = New ListViewItem.ListViewSubItem
+            subItem.Text = update_info(row, 7)
+            listItem.SubItems.Add(subItem)
 
-            a = aaa.ReadLine
-            ll = ll + 1
+            line = list_reader.ReadLine
+            row = row + 1
         Loop
-        aaa.Close()
+        list_reader.Close()
 
         IO.File.Delete(path_main & "\update.txt")
 
