@@ -55,8 +55,8 @@ Partial Public Class frmCL_add
 
 #Region " Private variables "
     Private WithEvents m_picker As DateTimePickerControl.DateTimePicker
-	Private it As System.Windows.Forms.ListViewItem
-	Private k As System.Windows.Forms.ListViewItem.ListViewSubItem
+	Private list_item As System.Windows.Forms.ListViewItem
+	Private sub_item As System.Windows.Forms.ListViewItem.ListViewSubItem
 	''' <summary>
 	''' round_new and match_new tell the OK handlers whether the open panel is adding or editing.
 	''' </summary>
@@ -101,17 +101,17 @@ Partial Public Class frmCL_add
 			' phase, match type, round type, the reverse of the file order.
 			If line.Substring(0, 1) = "[" Then
 				round_data = Split(line.Substring(1, line.Length - 2), ";")
-				it = New ListViewItem(round_data(0))
-				ListView_round.Items.Add(it)
-				k = New ListViewItem.ListViewSubItem
-				k.Text = round_data(3)
-				it.SubItems.Add(k)
-				k = New ListViewItem.ListViewSubItem
-				k.Text = round_data(2)
-				it.SubItems.Add(k)
-				k = New ListViewItem.ListViewSubItem
-				k.Text = round_data(1)
-				it.SubItems.Add(k)
+				list_item = New ListViewItem(round_data(0))
+				ListView_round.Items.Add(list_item)
+				sub_item = New ListViewItem.ListViewSubItem
+				sub_item.Text = round_data(3)
+				list_item.SubItems.Add(sub_item)
+				sub_item = New ListViewItem.ListViewSubItem
+				sub_item.Text = round_data(2)
+				list_item.SubItems.Add(sub_item)
+				sub_item = New ListViewItem.ListViewSubItem
+				sub_item.Text = round_data(1)
+				list_item.SubItems.Add(sub_item)
 			End If
 			line = myReader.ReadLine()
 		End While
@@ -311,10 +311,10 @@ Partial Public Class frmCL_add
             ' cup name;season;type. FileMode.Create truncates any existing file of that name.
             If opener = "system" Then
                 'Create cup_season.txt file
-                Dim myFileStream_err As New FileStream(path_to_data & "\" & cup_name & "_" & season & ".txt", FileMode.Create, FileAccess.Write)
-                Dim sWriter_err As New StreamWriter(myFileStream_err, System.Text.Encoding.Unicode)
-                sWriter_err.WriteLine(cup_name_to_write & ";" & season & ";" & cup_type)
-                sWriter_err.Close()
+                Dim myFileStream As New FileStream(path_to_data & "\" & cup_name & "_" & season & ".txt", FileMode.Create, FileAccess.Write)
+                Dim sWriter As New StreamWriter(myFileStream, System.Text.Encoding.Unicode)
+                sWriter.WriteLine(cup_name_to_write & ";" & season & ";" & cup_type)
+                sWriter.Close()
                 ' file_to_edit is set only after the file exists, and every later read uses it.
                 file_to_edit = cup_name & "_" & season & ".txt"
             End If
@@ -324,10 +324,10 @@ Partial Public Class frmCL_add
                 ' The user file name is built from day, month, year, hour, minute and second, each
                 ' without zero padding. It is therefore unique only to the second.
                 Dim user_date As String = user_time.Day & "_" & user_time.Month & "_" & user_time.Year & "_" & user_time.Hour & "_" & user_time.Minute & "_" & user_time.Second
-                Dim myFileStream_err As New FileStream(path_to_data & "\" & "usr_" & user_date & ".txt", FileMode.Create, FileAccess.Write)
-                Dim sWriter_err As New StreamWriter(myFileStream_err, System.Text.Encoding.Unicode)
-                sWriter_err.WriteLine(cup_name_to_write & ";" & season & ";" & cup_type)
-                sWriter_err.Close()
+                Dim myFileStream As New FileStream(path_to_data & "\" & "usr_" & user_date & ".txt", FileMode.Create, FileAccess.Write)
+                Dim sWriter As New StreamWriter(myFileStream, System.Text.Encoding.Unicode)
+                sWriter.WriteLine(cup_name_to_write & ";" & season & ";" & cup_type)
+                sWriter.Close()
                 file_to_edit = "usr_" & user_date & ".txt"
             End If
         Else
@@ -474,21 +474,21 @@ Partial Public Class frmCL_add
 				' other handlers read back as SubItems(4).
 				While Not (line.Substring(0, 1) = "[") And Not (line = Nothing)
 					match_data = Split(line, ";")
-					it = New ListViewItem(match_data(1))
-					ListView_match.Items.Add(it)
-					k = New ListViewItem.ListViewSubItem
-					k.Text = match_data(2)
-					it.SubItems.Add(k)
-					k = New ListViewItem.ListViewSubItem
+					list_item = New ListViewItem(match_data(1))
+					ListView_match.Items.Add(list_item)
+					sub_item = New ListViewItem.ListViewSubItem
+					sub_item.Text = match_data(2)
+					list_item.SubItems.Add(sub_item)
+					sub_item = New ListViewItem.ListViewSubItem
 					' Unplayed matches hold "..." in both score fields, so they show as "...-...".
-					k.Text = match_data(4) & "-" & match_data(5)
-					it.SubItems.Add(k)
-					k = New ListViewItem.ListViewSubItem
-					k.Text = match_data(3)
-					it.SubItems.Add(k)
-					k = New ListViewItem.ListViewSubItem
-					k.Text = match_data(0)
-					it.SubItems.Add(k)
+					sub_item.Text = match_data(4) & "-" & match_data(5)
+					list_item.SubItems.Add(sub_item)
+					sub_item = New ListViewItem.ListViewSubItem
+					sub_item.Text = match_data(3)
+					list_item.SubItems.Add(sub_item)
+					sub_item = New ListViewItem.ListViewSubItem
+					sub_item.Text = match_data(0)
+					list_item.SubItems.Add(sub_item)
 					line = myReader.ReadLine()
 					If line = vbNullString Then
 						Exit While

@@ -45,7 +45,7 @@ Public Class frmInfo
             fsrLang.Close()
         Catch notFound As System.IO.FileNotFoundException
             System.Windows.Forms.MessageBox.Show("File " & lang_xml & " not found.")
-        Catch invalidI As System.Xml.XmlException
+        Catch invalidXml As System.Xml.XmlException
             System.Windows.Forms.MessageBox.Show("XmlException occured")
         End Try
     End Sub
@@ -340,21 +340,21 @@ Public Class frmInfo
 
     Private Sub CreateDetailsFile()
         Dim file_path As String = path_to_data & "\details\" & file_to_edit
-        Dim FileStream As New IO.FileStream(file_path, IO.FileMode.Create, IO.FileAccess.Write)
-        Dim StreamWriter As New System.IO.StreamWriter(FileStream, System.Text.Encoding.Unicode)
+        Dim fs As New IO.FileStream(file_path, IO.FileMode.Create, IO.FileAccess.Write)
+        Dim sw As New System.IO.StreamWriter(fs, System.Text.Encoding.Unicode)
         Dim obj_reader As IO.StreamReader
         Dim line_arr() As String
 
         Dim matches_str() As String
 
         If cup_name = "league" Then
-            StreamWriter.WriteLine("[Match Info]")
+            sw.WriteLine("[Match Info]")
             ' League match ids are taken to be 1 to count_matches, one header for each.
             For i = 1 To count_matches
-                StreamWriter.WriteLine("--" & i)
+                sw.WriteLine("--" & i)
             Next
-            StreamWriter.WriteLine("[END]")
-            StreamWriter.Close()
+            sw.WriteLine("[END]")
+            sw.Close()
         End If
 
         If cup_name <> "league" Then
@@ -383,12 +383,12 @@ Public Class frmInfo
             Loop
             obj_reader.Close()
 
-            StreamWriter.WriteLine("[Match Info]")
+            sw.WriteLine("[Match Info]")
             For i = 1 To UBound(matches_str)
-                StreamWriter.WriteLine("--" & matches_str(i))
+                sw.WriteLine("--" & matches_str(i))
             Next
-            StreamWriter.WriteLine("[END]")
-            StreamWriter.Close()
+            sw.WriteLine("[END]")
+            sw.Close()
         End If
     End Sub
 
@@ -539,32 +539,32 @@ Public Class frmInfo
                 ' which truncates it and rewrites it entirely from the arrays.
                 obj_reader.Close()
                 ' write details
-                Dim FileStream As New IO.FileStream(path_to_data & "\details\" & file_to_edit, IO.FileMode.Create, IO.FileAccess.Write)
+                Dim fs As New IO.FileStream(path_to_data & "\details\" & file_to_edit, IO.FileMode.Create, IO.FileAccess.Write)
                 ' All writers use Encoding.Unicode; the readers depend on the byte order mark to
                 ' decode the file, so every writer has to keep the same encoding.
-                Dim StreamWriter As New System.IO.StreamWriter(FileStream, System.Text.Encoding.Unicode)
+                Dim sw As New System.IO.StreamWriter(fs, System.Text.Encoding.Unicode)
                 For a = 1 To UBound(matches)
-                    StreamWriter.WriteLine(matches(a))
+                    sw.WriteLine(matches(a))
                 Next
                 For a = 1 To (UBound(details))
-                    StreamWriter.WriteLine(details(a))
+                    sw.WriteLine(details(a))
                 Next
-                StreamWriter.WriteLine("[END]")
-                StreamWriter.Close()
+                sw.WriteLine("[END]")
+                sw.Close()
             End If
 
             If line = "[END]" Then 'write for league
                 obj_reader.Close()
-                Dim FileStream As New IO.FileStream(path_to_data & "\details\" & file_to_edit, IO.FileMode.Create, IO.FileAccess.Write)
-                Dim StreamWriter As New System.IO.StreamWriter(FileStream, System.Text.Encoding.Unicode)
+                Dim fs As New IO.FileStream(path_to_data & "\details\" & file_to_edit, IO.FileMode.Create, IO.FileAccess.Write)
+                Dim sw As New System.IO.StreamWriter(fs, System.Text.Encoding.Unicode)
                 For a = 1 To UBound(matches)
-                    StreamWriter.WriteLine(matches(a))
+                    sw.WriteLine(matches(a))
                 Next
                 For a = 1 To (UBound(details))
-                    StreamWriter.WriteLine(details(a))
+                    sw.WriteLine(details(a))
                 Next
-                StreamWriter.WriteLine("[END]")
-                StreamWriter.Close()
+                sw.WriteLine("[END]")
+                sw.Close()
             End If
         End If
 
@@ -636,16 +636,16 @@ Public Class frmInfo
             Loop
             obj_reader.Close()
             ' write details
-            Dim FileStream As New IO.FileStream(path_to_data & "\details\" & file_to_edit, IO.FileMode.Create, IO.FileAccess.Write)
-            Dim StreamWriter As New System.IO.StreamWriter(FileStream, System.Text.Encoding.Unicode)
+            Dim fs As New IO.FileStream(path_to_data & "\details\" & file_to_edit, IO.FileMode.Create, IO.FileAccess.Write)
+            Dim sw As New System.IO.StreamWriter(fs, System.Text.Encoding.Unicode)
             For a = 1 To UBound(matches)
-                StreamWriter.WriteLine(matches(a))
+                sw.WriteLine(matches(a))
             Next
             For a = 1 To (UBound(details))
-                StreamWriter.WriteLine(details(a))
+                sw.WriteLine(details(a))
             Next
-            StreamWriter.WriteLine("[END]")
-            StreamWriter.Close()
+            sw.WriteLine("[END]")
+            sw.Close()
         End If
 
         FillEvents(sender, e)
@@ -716,23 +716,23 @@ Public Class frmInfo
 
         ' write details
 
-        Dim FileStream As New IO.FileStream(path_to_data & "\details\" & file_to_edit, IO.FileMode.Create, IO.FileAccess.Write)
-        Dim StreamWriter As New System.IO.StreamWriter(FileStream, System.Text.Encoding.Unicode)
+        Dim fs As New IO.FileStream(path_to_data & "\details\" & file_to_edit, IO.FileMode.Create, IO.FileAccess.Write)
+        Dim sw As New System.IO.StreamWriter(fs, System.Text.Encoding.Unicode)
 
         ' write matches
         For a = 1 To (UBound(matches))
-            StreamWriter.WriteLine(matches(a))
+            sw.WriteLine(matches(a))
         Next
 
         ' write events
         If y > 1 Then
             For a = 1 To (UBound(details))
-                StreamWriter.WriteLine(details(a))
+                sw.WriteLine(details(a))
             Next
         End If
 
-        StreamWriter.WriteLine("[END]")
-        StreamWriter.Close()
+        sw.WriteLine("[END]")
+        sw.Close()
 
         FillEvents(sender, e)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default

@@ -609,8 +609,8 @@ Public Class frmLeague_add
         Hide_Match()
         ' Rows for matchday k (index k-1) run from (k-1)*n/2+1 to k*n/2. Example: 6 teams,
         ' matchday 3 gives rows 7 to 9.
-        Dim i_start As Integer = (ComboBox_matchday.SelectedIndex + 1 - 1) * count_teams / 2 + 1
-        Dim i_stop As Integer = ((ComboBox_matchday.SelectedIndex + 1 - 1) * count_teams / 2 + 1 + (count_teams / 2 - 1))
+        Dim i_start As Integer = ComboBox_matchday.SelectedIndex * count_teams / 2 + 1
+        Dim i_stop As Integer = (ComboBox_matchday.SelectedIndex * count_teams / 2 + 1 + (count_teams / 2 - 1))
         ListBox1.Items.Clear()
         Dim i As Integer
         For i = i_start To i_stop
@@ -624,15 +624,15 @@ Public Class frmLeague_add
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         ' Same mapping as the matchday list: the list position is added to the first row of the
         ' chosen matchday.
-        Dim loc_page As Integer = (ComboBox_matchday.SelectedIndex + 1 - 1) * count_teams / 2 + 1 + ListBox1.SelectedIndex
-        ComboBox_home.Text = dsMatches.Tables(0).Rows(loc_page)(1)
-        ComboBox_away.Text = dsMatches.Tables(0).Rows(loc_page)(2)
+        Dim match_row As Integer = ComboBox_matchday.SelectedIndex * count_teams / 2 + 1 + ListBox1.SelectedIndex
+        ComboBox_home.Text = dsMatches.Tables(0).Rows(match_row)(1)
+        ComboBox_away.Text = dsMatches.Tables(0).Rows(match_row)(2)
         ' The placeholder date is skipped, so the picker keeps its previous value for undated
         ' matches.
-        If dsMatches.Tables(0).Rows(loc_page)(0) <> "../../.." Then
+        If dsMatches.Tables(0).Rows(match_row)(0) <> "../../.." Then
             ' The stored text is turned back into a date using the device culture. It was written
             ' with ToShortDateString, so both sides depend on the same culture.
-            m_picker.Value = dsMatches.Tables(0).Rows(loc_page)(0)
+            m_picker.Value = dsMatches.Tables(0).Rows(match_row)(0)
         End If
         Show_Match()
     End Sub
@@ -642,15 +642,15 @@ Public Class frmLeague_add
     ''' row.
     ''' </summary>
     Private Sub PictureBox2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
-        Dim loc_page As Integer = (ComboBox_matchday.SelectedIndex + 1 - 1) * count_teams / 2 + 1 + ListBox1.SelectedIndex
+        Dim match_row As Integer = ComboBox_matchday.SelectedIndex * count_teams / 2 + 1 + ListBox1.SelectedIndex
         ' Applying a match also resets both result fields to "...", so results loaded in edit mode
         ' are dropped for that match.
-        dsMatches.Tables(0).Rows(loc_page)(0) = m_picker.Value.ToShortDateString()
-        dsMatches.Tables(0).Rows(loc_page)(1) = ComboBox_home.Text
-        dsMatches.Tables(0).Rows(loc_page)(2) = ComboBox_away.Text
-        dsMatches.Tables(0).Rows(loc_page)(3) = ComboBox_matchday.SelectedIndex + 1
-        dsMatches.Tables(0).Rows(loc_page)(4) = "..."
-        dsMatches.Tables(0).Rows(loc_page)(5) = "..."
+        dsMatches.Tables(0).Rows(match_row)(0) = m_picker.Value.ToShortDateString()
+        dsMatches.Tables(0).Rows(match_row)(1) = ComboBox_home.Text
+        dsMatches.Tables(0).Rows(match_row)(2) = ComboBox_away.Text
+        dsMatches.Tables(0).Rows(match_row)(3) = ComboBox_matchday.SelectedIndex + 1
+        dsMatches.Tables(0).Rows(match_row)(4) = "..."
+        dsMatches.Tables(0).Rows(match_row)(5) = "..."
         Hide_Match()
         ' Rebuilds the list so the edited line shows the new date and teams.
         ComboBox_matchday_SelectedIndexChanged(sender, e)
@@ -676,7 +676,7 @@ Public Class frmLeague_add
             Next
 
             Dim fs_country_season As FileStream
-            Dim fs As StreamWriter
+            Dim sw As StreamWriter
             If league_type = "system" Then
                 ' System files are named country_season.txt with the country lower-cased, and an
                 ' existing file of that name is overwritten.
@@ -688,48 +688,48 @@ Public Class frmLeague_add
             End If
             ' Written as UTF-16, and the edit reader in Load picks this up from the byte order
             ' mark.
-            fs = New StreamWriter(fs_country_season, System.Text.Encoding.Unicode)
+            sw = New StreamWriter(fs_country_season, System.Text.Encoding.Unicode)
 
             ' Header line: country;name;season plus fixed points for win, draw and loss. Every
             ' team is then written with 0 start points.
-            fs.WriteLine(country_name & ";" & NameOfChamp & ";" & s_year & ";w=3;d=1;l=0")
-            fs.WriteLine("[Teams, start points]")
+            sw.WriteLine(country_name & ";" & NameOfChamp & ";" & s_year & ";w=3;d=1;l=0")
+            sw.WriteLine("[Teams, start points]")
             For i = 1 To ListBox_teams.Items.Count
-                fs.WriteLine(ListBox_teams.Items(i - 1) & ";0")
+                sw.WriteLine(ListBox_teams.Items(i - 1) & ";0")
             Next
-            fs.WriteLine("[Calendar]")
+            sw.WriteLine("[Calendar]")
             For i = 1 To count_matches
                 ' The last calendar line is written without a line break.
                 If i = count_matches Then
-                    fs.Write(i & ";" & dsMatches.Tables(0).Rows(i)(3) & ";" & dsMatches.Tables(0).Rows(i)(0) & ";" & dsMatches.Tables(0).Rows(i)(1) & ";" & dsMatches.Tables(0).Rows(i)(2) & ";" & dsMatches.Tables(0).Rows(i)(4) & ";" & dsMatches.Tables(0).Rows(i)(5))
+                    sw.Write(i & ";" & dsMatches.Tables(0).Rows(i)(3) & ";" & dsMatches.Tables(0).Rows(i)(0) & ";" & dsMatches.Tables(0).Rows(i)(1) & ";" & dsMatches.Tables(0).Rows(i)(2) & ";" & dsMatches.Tables(0).Rows(i)(4) & ";" & dsMatches.Tables(0).Rows(i)(5))
                 Else
-                    fs.WriteLine(i & ";" & dsMatches.Tables(0).Rows(i)(3) & ";" & dsMatches.Tables(0).Rows(i)(0) & ";" & dsMatches.Tables(0).Rows(i)(1) & ";" & dsMatches.Tables(0).Rows(i)(2) & ";" & dsMatches.Tables(0).Rows(i)(4) & ";" & dsMatches.Tables(0).Rows(i)(5))
+                    sw.WriteLine(i & ";" & dsMatches.Tables(0).Rows(i)(3) & ";" & dsMatches.Tables(0).Rows(i)(0) & ";" & dsMatches.Tables(0).Rows(i)(1) & ";" & dsMatches.Tables(0).Rows(i)(2) & ";" & dsMatches.Tables(0).Rows(i)(4) & ";" & dsMatches.Tables(0).Rows(i)(5))
                 End If
             Next
-            fs.Close()
+            sw.Close()
 
             If league_type = "user" Then
                 ' Each championship gets a companion file of the same name under details, with one
                 ' "--i" marker per match between "[Match Info]" and "[END]".
                 fs_country_season = New FileStream(path_to_data & "\details\" & country_name.ToLower & "_" & s_year & "_" & date_string & ".txt", FileMode.Create, FileAccess.Write)
-                fs = New StreamWriter(fs_country_season, System.Text.Encoding.Unicode)
-                fs.WriteLine("[Match Info]")
+                sw = New StreamWriter(fs_country_season, System.Text.Encoding.Unicode)
+                sw.WriteLine("[Match Info]")
                 For i = 1 To count_matches
-                    fs.WriteLine("--" & i)
+                    sw.WriteLine("--" & i)
                 Next
-                fs.WriteLine("[END]")
-                fs.Close()
+                sw.WriteLine("[END]")
+                sw.Close()
             End If
 
             If league_type = "system" Then
                 fs_country_season = New FileStream(path_to_data & "\details\" & country_name.ToLower & "_" & s_year & ".txt", FileMode.Create, FileAccess.Write)
-                fs = New StreamWriter(fs_country_season, System.Text.Encoding.Unicode)
-                fs.WriteLine("[Match Info]")
+                sw = New StreamWriter(fs_country_season, System.Text.Encoding.Unicode)
+                sw.WriteLine("[Match Info]")
                 For i = 1 To count_matches
-                    fs.WriteLine("--" & i)
+                    sw.WriteLine("--" & i)
                 Next
-                fs.WriteLine("[END]")
-                fs.Close()
+                sw.WriteLine("[END]")
+                sw.Close()
 
             End If
 
@@ -768,26 +768,26 @@ Public Class frmLeague_add
             '----------
 
             Dim fs_country_season As FileStream
-            Dim fs As StreamWriter
+            Dim sw As StreamWriter
             ' FileMode.Create truncates the existing file, so the whole season is rewritten. The
             ' details file is not touched here.
             fs_country_season = New FileStream(path_edited, FileMode.Create, FileAccess.Write)
-            fs = New StreamWriter(fs_country_season, System.Text.Encoding.Unicode)
+            sw = New StreamWriter(fs_country_season, System.Text.Encoding.Unicode)
 
-            fs.WriteLine(country_name & ";" & NameOfChamp & ";" & s_year & ";" & points_per_result)
-            fs.WriteLine("[Teams, start points]")
+            sw.WriteLine(country_name & ";" & NameOfChamp & ";" & s_year & ";" & points_per_result)
+            sw.WriteLine("[Teams, start points]")
             For i = 1 To ListBox_teams.Items.Count
-                fs.WriteLine(ListBox_teams.Items(i - 1) & ";" & start_points(ListBox_teams.Items(i - 1)))
+                sw.WriteLine(ListBox_teams.Items(i - 1) & ";" & start_points(ListBox_teams.Items(i - 1)))
             Next
-            fs.WriteLine("[Calendar]")
+            sw.WriteLine("[Calendar]")
             For i = 1 To count_matches
                 If i = count_matches Then
-                    fs.Write(i & ";" & dsMatches.Tables(0).Rows(i)(3) & ";" & dsMatches.Tables(0).Rows(i)(0) & ";" & dsMatches.Tables(0).Rows(i)(1) & ";" & dsMatches.Tables(0).Rows(i)(2) & ";" & dsMatches.Tables(0).Rows(i)(4) & ";" & dsMatches.Tables(0).Rows(i)(5))
+                    sw.Write(i & ";" & dsMatches.Tables(0).Rows(i)(3) & ";" & dsMatches.Tables(0).Rows(i)(0) & ";" & dsMatches.Tables(0).Rows(i)(1) & ";" & dsMatches.Tables(0).Rows(i)(2) & ";" & dsMatches.Tables(0).Rows(i)(4) & ";" & dsMatches.Tables(0).Rows(i)(5))
                 Else
-                    fs.WriteLine(i & ";" & dsMatches.Tables(0).Rows(i)(3) & ";" & dsMatches.Tables(0).Rows(i)(0) & ";" & dsMatches.Tables(0).Rows(i)(1) & ";" & dsMatches.Tables(0).Rows(i)(2) & ";" & dsMatches.Tables(0).Rows(i)(4) & ";" & dsMatches.Tables(0).Rows(i)(5))
+                    sw.WriteLine(i & ";" & dsMatches.Tables(0).Rows(i)(3) & ";" & dsMatches.Tables(0).Rows(i)(0) & ";" & dsMatches.Tables(0).Rows(i)(1) & ";" & dsMatches.Tables(0).Rows(i)(2) & ";" & dsMatches.Tables(0).Rows(i)(4) & ";" & dsMatches.Tables(0).Rows(i)(5))
                 End If
             Next
-            fs.Close()
+            sw.Close()
 
 
             Cursor.Current = Cursors.Default
