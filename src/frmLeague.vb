@@ -225,16 +225,16 @@ Public Class frmLeague
         Dim i As Integer
         i = 1
         str = SR.ReadLine()
-        Dim splitted(), splitted_1(), splitted_3() As String
+        Dim splitted(), key_value(), team_line() As String
         splitted = Split(str, ";")
         ' Fields 3 to 5 of the first line are key=value pairs. Only the value after "=" is used,
         ' as the points for a win, a draw and a loss.
-        splitted_1 = Split(splitted(3), "=")
-        wins_points = splitted_1(1)
-        splitted_1 = Split(splitted(4), "=")
-        draws_points = splitted_1(1)
-        splitted_1 = Split(splitted(5), "=")
-        losses_points = splitted_1(1)
+        key_value = Split(splitted(3), "=")
+        wins_points = key_value(1)
+        key_value = Split(splitted(4), "=")
+        draws_points = key_value(1)
+        key_value = Split(splitted(5), "=")
+        losses_points = key_value(1)
         ' The file must contain a "[Teams, start points]" line and, after it, a "[Calendar]" line.
         ' Each line between them is "name;start points".
         While str <> "[Teams, start points]"
@@ -242,9 +242,9 @@ Public Class frmLeague
         End While
         str = SR.ReadLine
         While str <> "[Calendar]"
-            splitted_3 = Split(str, ";")
-            team_eng(i, 0) = splitted_3(0)
-            team_eng(i, 1) = splitted_3(1)
+            team_line = Split(str, ";")
+            team_eng(i, 0) = team_line(0)
+            team_eng(i, 1) = team_line(1)
             i = i + 1
             str = SR.ReadLine()
         End While
@@ -749,31 +749,31 @@ Public Class frmLeague
         End If
         Call Hide_Match()
         '----------Send data 
-        Dim x(), y() As String
+        Dim lines_before(), calendar_lines() As String
         Dim i, j, k, l, m As Long
 
         '------------load detail
         i = 1
-        ' Lines up to and including "[Calendar]" are copied unchanged. The x and y arrays are used
-        ' from index 1, not 0.
+        ' Lines up to and including "[Calendar]" are copied unchanged. The lines_before and
+        ' calendar_lines arrays are used from index 1, not 0.
         Dim SR As New StreamReader(path_to_data & "\" & file_to_load)
         Dim str As String
         str = SR.ReadLine()
         While str <> "[Calendar]"
-            ReDim Preserve x(i)
-            x(i) = str
+            ReDim Preserve lines_before(i)
+            lines_before(i) = str
             i = i + 1
             str = SR.ReadLine
         End While
-        ReDim Preserve x(i)
-        x(i) = str
+        ReDim Preserve lines_before(i)
+        lines_before(i) = str
         j = 1
         For k = 1 To count_matches
             str = SR.ReadLine
-            ReDim Preserve y(j)
+            ReDim Preserve calendar_lines(j)
             ' Calendar lines are rebuilt from dsGr in file field order, so every score held in
             ' memory is written, not just the edited one.
-            y(j) = dsGr.Tables(0).Rows(k - 1).Item(6) & ";" & dsGr.Tables(0).Rows(k - 1).Item(5) & ";" & dsGr.Tables(0).Rows(k - 1).Item(4) & ";" & dsGr.Tables(0).Rows(k - 1).Item(0) & ";" & dsGr.Tables(0).Rows(k - 1).Item(1) & ";" & dsGr.Tables(0).Rows(k - 1).Item(2) & ";" & dsGr.Tables(0).Rows(k - 1).Item(3)
+            calendar_lines(j) = dsGr.Tables(0).Rows(k - 1).Item(6) & ";" & dsGr.Tables(0).Rows(k - 1).Item(5) & ";" & dsGr.Tables(0).Rows(k - 1).Item(4) & ";" & dsGr.Tables(0).Rows(k - 1).Item(0) & ";" & dsGr.Tables(0).Rows(k - 1).Item(1) & ";" & dsGr.Tables(0).Rows(k - 1).Item(2) & ";" & dsGr.Tables(0).Rows(k - 1).Item(3)
             j = j + 1
         Next k
         ' The reader must be closed before FileMode.Create truncates the same file.
@@ -781,15 +781,15 @@ Public Class frmLeague
         ' The file is always rewritten as UTF-16 (Encoding.Unicode), whatever encoding it had
         ' before.
         Dim SW As New StreamWriter(New FileStream(path_to_data & "\" & file_to_load, FileMode.Create, FileAccess.Write), System.Text.Encoding.Unicode)
-        For l = 1 To x.Length - 1
-            SW.WriteLine(x(l))
+        For l = 1 To lines_before.Length - 1
+            SW.WriteLine(lines_before(l))
         Next l
-        For m = 1 To y.Length - 1
+        For m = 1 To calendar_lines.Length - 1
             ' The last calendar line is written without a trailing line break.
-            If m = (y.Length - 1) Then
-                SW.Write(y(m))
+            If m = (calendar_lines.Length - 1) Then
+                SW.Write(calendar_lines(m))
             Else
-                SW.WriteLine(y(m))
+                SW.WriteLine(calendar_lines(m))
             End If
         Next m
         SW.Close()
@@ -1015,7 +1015,7 @@ Public Class frmLeague
         dsGr.Tables(0).Rows(match).Item(3) = "..." 'res2
         Call Hide_Match()
         '----------Send data 
-        Dim x(), y() As String
+        Dim lines_before(), calendar_lines() As String
         Dim j, k, l, m, n As Long
         '------------load detail
         j = 1
@@ -1023,31 +1023,31 @@ Public Class frmLeague
         Dim str As String
         str = SR.ReadLine()
         While str <> "[Calendar]"
-            ReDim Preserve x(j)
-            x(j) = str
+            ReDim Preserve lines_before(j)
+            lines_before(j) = str
             j = j + 1
             str = SR.ReadLine
         End While
-        ReDim Preserve x(j)
-        x(j) = str
+        ReDim Preserve lines_before(j)
+        lines_before(j) = str
         k = 1
         For l = 1 To count_matches
             str = SR.ReadLine
-            ReDim Preserve y(k)
-            y(k) = dsGr.Tables(0).Rows(l - 1).Item(6) & ";" & dsGr.Tables(0).Rows(l - 1).Item(5) & ";" & dsGr.Tables(0).Rows(l - 1).Item(4) & ";" & dsGr.Tables(0).Rows(l - 1).Item(0) & ";" & dsGr.Tables(0).Rows(l - 1).Item(1) & ";" & dsGr.Tables(0).Rows(l - 1).Item(2) & ";" & dsGr.Tables(0).Rows(l - 1).Item(3)
+            ReDim Preserve calendar_lines(k)
+            calendar_lines(k) = dsGr.Tables(0).Rows(l - 1).Item(6) & ";" & dsGr.Tables(0).Rows(l - 1).Item(5) & ";" & dsGr.Tables(0).Rows(l - 1).Item(4) & ";" & dsGr.Tables(0).Rows(l - 1).Item(0) & ";" & dsGr.Tables(0).Rows(l - 1).Item(1) & ";" & dsGr.Tables(0).Rows(l - 1).Item(2) & ";" & dsGr.Tables(0).Rows(l - 1).Item(3)
             k = k + 1
         Next l
         SR.Close()
         Dim fs As New FileStream(path_to_data & "\" & file_to_load, FileMode.Create, FileAccess.Write)
         Dim SW As StreamWriter = New StreamWriter(fs, System.Text.Encoding.Unicode)
-        For m = 1 To x.Length - 1
-            SW.WriteLine(x(m))
+        For m = 1 To lines_before.Length - 1
+            SW.WriteLine(lines_before(m))
         Next m
-        For n = 1 To y.Length - 1
-            If n = (y.Length - 1) Then
-                SW.Write(y(n))
+        For n = 1 To calendar_lines.Length - 1
+            If n = (calendar_lines.Length - 1) Then
+                SW.Write(calendar_lines(n))
             Else
-                SW.WriteLine(y(n))
+                SW.WriteLine(calendar_lines(n))
             End If
         Next n
         SW.Close()
