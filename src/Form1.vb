@@ -62,14 +62,14 @@ Partial Public Class Form1
         ' settings.ini must exist and hold "lang=<value>" on its first line and "host=<value>" on
         ' its second. Each value is the text between the first and second "=". A line without "="
         ' makes arrs(1) fail.
-        Dim sw1 As New StreamReader(path_main + "\settings.ini")
+        Dim sr As New StreamReader(path_main + "\settings.ini")
         Dim s As String
         Dim arrs() As String
-        s = sw1.ReadLine()
+        s = sr.ReadLine()
         ReDim arrs(1)
         arrs = Split(s, "=")
         lang = arrs(1)
-        s = sw1.ReadLine()
+        s = sr.ReadLine()
         arrs = Split(s, "=")
         url_host = arrs(1)
         ' If the saved value matches none of the three names, the designer default leaves English
@@ -90,7 +90,7 @@ Partial Public Class Form1
             Me.MenuItem_rus.Checked = True
         End If
         Me.translate()
-        sw1.Close()
+        sr.Close()
     End Sub
 
     ''' <summary>
@@ -125,13 +125,13 @@ Partial Public Class Form1
         ' FileMode.Create truncates the file, so both lines are rewritten in the order Form1_Load
         ' reads them. url_host is written back unchanged so the host is kept. Code page 1251 is
         ' Windows Cyrillic.
-        Dim FS3 As New FileStream(path_main + "\settings.ini", FileMode.Create, FileAccess.Write)
-        Dim SW3 As New StreamWriter(FS3, System.Text.Encoding.GetEncoding(1251))
-        SW3.WriteLine("lang=" & "english")
-        SW3.Write("host=" & url_host)
+        Dim fs As New FileStream(path_main + "\settings.ini", FileMode.Create, FileAccess.Write)
+        Dim sw As New StreamWriter(fs, System.Text.Encoding.GetEncoding(1251))
+        sw.WriteLine("lang=" & "english")
+        sw.Write("host=" & url_host)
         lang = "english"
         Me.translate()
-        SW3.Close()
+        sw.Close()
     End Sub
 
     Private Sub MenuItem_ger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_ger.Click
@@ -139,13 +139,13 @@ Partial Public Class Form1
         Me.MenuItem_eng.Checked = False
         Me.MenuItem_ger.Checked = True
         Me.MenuItem_rus.Checked = False
-        Dim FS3 As New FileStream(path_main + "\settings.ini", FileMode.Create, FileAccess.Write)
-        Dim SW3 As New StreamWriter(FS3, System.Text.Encoding.GetEncoding(1251))
-        SW3.WriteLine("lang=" & "german")
-        SW3.Write("host=" & url_host)
+        Dim fs As New FileStream(path_main + "\settings.ini", FileMode.Create, FileAccess.Write)
+        Dim sw As New StreamWriter(fs, System.Text.Encoding.GetEncoding(1251))
+        sw.WriteLine("lang=" & "german")
+        sw.Write("host=" & url_host)
         lang = "german"
         Me.translate()
-        SW3.Close()
+        sw.Close()
     End Sub
 
     Private Sub MenuItem_rus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_rus.Click
@@ -153,13 +153,13 @@ Partial Public Class Form1
         Me.MenuItem_eng.Checked = False
         Me.MenuItem_ger.Checked = False
         Me.MenuItem_rus.Checked = True
-        Dim FS3 As New FileStream(path_main + "\settings.ini", FileMode.Create, FileAccess.Write)
-        Dim SW3 As New StreamWriter(FS3, System.Text.Encoding.GetEncoding(1251))
-        SW3.WriteLine("lang=" & "russian")
-        SW3.Write("host=" & url_host)
+        Dim fs As New FileStream(path_main + "\settings.ini", FileMode.Create, FileAccess.Write)
+        Dim sw As New StreamWriter(fs, System.Text.Encoding.GetEncoding(1251))
+        sw.WriteLine("lang=" & "russian")
+        sw.Write("host=" & url_host)
         lang = "russian"
         Me.translate()
-        SW3.Close()
+        sw.Close()
     End Sub
 
     Private Sub translate()

@@ -247,8 +247,8 @@ Public Class frmInfo
         Dim under_match As Boolean = False
 
         ' create listviewitem for icon
-        Dim liI As ListViewItem
-        Dim subliI As ListViewItem.ListViewSubItem
+        Dim list_item As ListViewItem
+        Dim sub_item As ListViewItem.ListViewSubItem
 
         ' read data
         Dim obj_reader As IO.StreamReader
@@ -282,49 +282,49 @@ Public Class frmInfo
             If under_match = True Then
                 If str.Substring(0, 1) <> "-" Then
                     line_arr = Split(str, ";")
-                    liI = New ListViewItem
+                    list_item = New ListViewItem
                     ' show img
                     Select Case line_arr(3)
                         ' Event codes map to ImageList positions 0 to 5, the same order as the
                         ' event combo box; an unknown code leaves the item without an icon.
                         Case "g"
-                            liI.ImageIndex = 0
+                            list_item.ImageIndex = 0
                         Case "yc"
-                            liI.ImageIndex = 1
+                            list_item.ImageIndex = 1
                         Case "rc"
-                            liI.ImageIndex = 2
+                            list_item.ImageIndex = 2
                         Case "p"
-                            liI.ImageIndex = 3
+                            list_item.ImageIndex = 3
                         Case "i"
-                            liI.ImageIndex = 4
+                            list_item.ImageIndex = 4
                         Case "o"
-                            liI.ImageIndex = 5
+                            list_item.ImageIndex = 5
                     End Select
-                    ListView_details.Items.Add(liI)
+                    ListView_details.Items.Add(list_item)
 
-                    subliI = New ListViewItem.ListViewSubItem
-                    subliI.Text = (line_arr(1))
-                    liI.SubItems.Add(subliI)
+                    sub_item = New ListViewItem.ListViewSubItem
+                    sub_item.Text = (line_arr(1))
+                    list_item.SubItems.Add(sub_item)
 
                     '' home
-                    subliI = New ListViewItem.ListViewSubItem
+                    sub_item = New ListViewItem.ListViewSubItem
                     ' Team field 1 fills the home column and 2 fills the away column, so each
                     ' event shows in exactly one of the two.
                     If CDbl(line_arr(0)) = 1 Then
-                        subliI.Text = (line_arr(2))
+                        sub_item.Text = (line_arr(2))
                     Else
-                        subliI.Text = ("")
+                        sub_item.Text = ("")
                     End If
-                    liI.SubItems.Add(subliI)
+                    list_item.SubItems.Add(sub_item)
 
                     '' away
-                    subliI = New ListViewItem.ListViewSubItem
+                    sub_item = New ListViewItem.ListViewSubItem
                     If CDbl(line_arr(0)) = 2 Then
-                        subliI.Text = (line_arr(2))
+                        sub_item.Text = (line_arr(2))
                     Else
-                        subliI.Text = ("")
+                        sub_item.Text = ("")
                     End If
-                    liI.SubItems.Add(subliI)
+                    list_item.SubItems.Add(sub_item)
                 End If
             End If
 
@@ -493,33 +493,33 @@ Public Class frmInfo
 
             ' writing
             ' add event
-            Dim t_e As String
-            Dim t_id As Short
+            Dim event_code As String
+            Dim team_id As Short
 
             ' The home team is combo index 0 and is stored as 1. The away team is index 1 and is
             ' stored as 2.
             If ComboBox_team.SelectedIndex = 0 Then
-                t_id = 1
+                team_id = 1
             End If
             If ComboBox_team.SelectedIndex = 1 Then
-                t_id = 2
+                team_id = 2
             End If
 
-            If ComboBox_event.SelectedIndex = 0 Then t_e = "g"
-            If ComboBox_event.SelectedIndex = 1 Then t_e = "yc"
-            If ComboBox_event.SelectedIndex = 2 Then t_e = "rc"
-            If ComboBox_event.SelectedIndex = 3 Then t_e = "p"
-            If ComboBox_event.SelectedIndex = 4 Then t_e = "i"
-            If ComboBox_event.SelectedIndex = 5 Then t_e = "o"
+            If ComboBox_event.SelectedIndex = 0 Then event_code = "g"
+            If ComboBox_event.SelectedIndex = 1 Then event_code = "yc"
+            If ComboBox_event.SelectedIndex = 2 Then event_code = "rc"
+            If ComboBox_event.SelectedIndex = 3 Then event_code = "p"
+            If ComboBox_event.SelectedIndex = 4 Then event_code = "i"
+            If ComboBox_event.SelectedIndex = 5 Then event_code = "o"
 
             If cup_name = "league" Then
                 y = y + 1
                 ReDim Preserve details(y)
-                details(y) = t_id & ";" & TextBox_minute.Text & ";" & TextBox_player.Text & ";" & t_e
+                details(y) = team_id & ";" & TextBox_minute.Text & ";" & TextBox_player.Text & ";" & event_code
             Else
                 y = y + 1
                 ReDim Preserve details(y)
-                details(y) = t_id & ";" & TextBox_minute.Text & ";" & TextBox_player.Text & ";" & t_e
+                details(y) = team_id & ";" & TextBox_minute.Text & ";" & TextBox_player.Text & ";" & event_code
             End If
 
             ' A following "--" header means other match blocks come after this one and must be
@@ -595,32 +595,32 @@ Public Class frmInfo
             ' added at the same position so the order in the block does not change.
             line = obj_reader.ReadLine()
 
-            Dim t_e As String
-            Dim t_id As Short
+            Dim event_code As String
+            Dim team_id As Short
 
             If ComboBox_team.SelectedIndex = 0 Then
-                t_id = 1
+                team_id = 1
             End If
             If ComboBox_team.SelectedIndex = 1 Then
-                t_id = 2
+                team_id = 2
             End If
 
-            If ComboBox_event.SelectedIndex = 0 Then t_e = "g"
-            If ComboBox_event.SelectedIndex = 1 Then t_e = "yc"
-            If ComboBox_event.SelectedIndex = 2 Then t_e = "rc"
-            If ComboBox_event.SelectedIndex = 3 Then t_e = "p"
-            If ComboBox_event.SelectedIndex = 4 Then t_e = "i"
-            If ComboBox_event.SelectedIndex = 5 Then t_e = "o"
+            If ComboBox_event.SelectedIndex = 0 Then event_code = "g"
+            If ComboBox_event.SelectedIndex = 1 Then event_code = "yc"
+            If ComboBox_event.SelectedIndex = 2 Then event_code = "rc"
+            If ComboBox_event.SelectedIndex = 3 Then event_code = "p"
+            If ComboBox_event.SelectedIndex = 4 Then event_code = "i"
+            If ComboBox_event.SelectedIndex = 5 Then event_code = "o"
             If cup_name = "league" Then
                 y = y + 1
                 ' add event
                 ReDim Preserve details(y)
-                details(y) = t_id & ";" & TextBox_minute.Text & ";" & TextBox_player.Text & ";" & t_e
+                details(y) = team_id & ";" & TextBox_minute.Text & ";" & TextBox_player.Text & ";" & event_code
             Else
                 y = y + 1
                 ' add event
                 ReDim Preserve details(y)
-                details(y) = t_id & ";" & TextBox_minute.Text & ";" & TextBox_player.Text & ";" & t_e
+                details(y) = team_id & ";" & TextBox_minute.Text & ";" & TextBox_player.Text & ";" & event_code
             End If
 
 
